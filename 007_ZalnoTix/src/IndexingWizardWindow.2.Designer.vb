@@ -1,0 +1,64 @@
+Partial Class IndexingWizardWindow
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ButtonCancel As System.Windows.Forms.Button
+    Friend WithEvents ButtonBack As System.Windows.Forms.Button
+    Friend WithEvents ButtonNext As System.Windows.Forms.Button
+    Friend WithEvents ButtonFinish As System.Windows.Forms.Button
+    Friend WithEvents ToolTipBookWizard As System.Windows.Forms.ToolTip
+    Public WithEvents SSTabSteps As System.Windows.Forms.TabControl
+    Public WithEvents TabPage0 As System.Windows.Forms.TabPage
+    Friend WithEvents PictureBox13 As System.Windows.Forms.PictureBox
+    Public WithEvents Label39 As System.Windows.Forms.Label
+    Public WithEvents Label35 As System.Windows.Forms.Label
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Public WithEvents Image1 As System.Windows.Forms.PictureBox
+    Public WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents Label40 As System.Windows.Forms.Label
+    Public WithEvents Label28 As System.Windows.Forms.Label
+    Public WithEvents tvwLayouts As System.Windows.Forms.TreeView
+    Public WithEvents Frame4 As System.Windows.Forms.GroupBox
+    Public WithEvents chkMapOnLayout As System.Windows.Forms.CheckBox
+    Public WithEvents Label29 As System.Windows.Forms.Label
+    Public WithEvents Label27 As System.Windows.Forms.Label
+    Public WithEvents Label30 As System.Windows.Forms.Label
+    Public WithEvents chkShowDataFrames As System.Windows.Forms.CheckBox
+    Public WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents Label44 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Public WithEvents tvwLayers As System.Windows.Forms.TreeView
+    Public WithEvents optListingSourceAnno As System.Windows.Forms.RadioButton
+    Public WithEvents optListingSourceFeature As System.Windows.Forms.RadioButton
+    Public WithEvents Frame5 As System.Windows.Forms.GroupBox
+    Public WithEvents chkCenterOnly As System.Windows.Forms.CheckBox
+    Public WithEvents chkSelectedOnly As System.Windows.Forms.CheckBox
+    Public WithEvents chkVisibleOnly As System.Windows.Forms.CheckBox
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents chkIndexBoundary As System.Windows.Forms.CheckBox
+    Public WithEvents cmbPolygonLayer As System.Windows.Forms.ComboBox
+    Public WithEvents chkIndexPolygonLayer As System.Windows.Forms.CheckBox
+    Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Public WithEvents chkIndexGrid As System.Windows.Forms.CheckBox
+    Public WithEvents chkInsideIndexOnly As System.Windows.Forms.CheckBox
+    Public WithEvents chkIndexSeries As System.Windows.Forms.CheckBox
+    Public WithEvents Label24 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Frame8 As System.Windows.Forms.GroupBox
+    Public WithEvents chkSelectedPolygonsOnly As System.Windows.Forms.CheckBox
+    Public WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Public WithEvents Label52 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents lblExpression As System.Windows.Forms.Label
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Frame2 As System.Windows.Forms.Panel
+    Public WithEvents optDataSourceLayer As System.Windows.Forms.RadioButton
+    Public WithEvents optDataSourceMap As System.Windows.Forms.RadioButton
+#End Region 
+End Class
