@@ -48,7 +48,17 @@ Partial Public Class clsExtension
     End Sub
 #End Region
 
+    Private m_application As IApplication
+    Private m_MXDoc As IMxDocument
+    Private m_docEvents As IDocumentEvents_Event
+
     Public Sub New()
+    End Sub
+
+    Private Sub SetUpDocumentEvent(ByVal myDocument As IDocument)
+        m_docEvents = CType(myDocument, IDocumentEvents_Event)
+        AddHandler m_docEvents.NewDocument, AddressOf OnNewDocument
+        AddHandler m_docEvents.OpenDocument, AddressOf OnOpenDocument
     End Sub
 
 #Region "IExtension Members"

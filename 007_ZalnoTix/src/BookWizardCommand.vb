@@ -6,17 +6,14 @@ Imports System.Drawing
 Imports System.Windows.Forms
 Imports ESRI.ArcGIS.Framework
 
-<Guid("A663AFA6-BE93-47EC-9CAF-540FC1A7FBA3"), _
-ClassInterface(ClassInterfaceType.None), _
-ProgId("ZalnoTix.BookWizardCommand"), _
+<ProgId("ZalnoTix.BookWizardCommand"), _
 ComClass(BookWizardCommand.ClassId, BookWizardCommand.InterfaceId, BookWizardCommand.EventsId)> _
 Public NotInheritable Class BookWizardCommand
     Inherits ESRI.ArcGIS.ADF.BaseClasses.BaseCommand
 
 #Region "COM GUIDs"
     ''' <summary>
-    ''' Keep this identical to the Guid attribute on the class; ComClass uses it as the COM class
-    ''' identity.
+    ''' ComClass uses it as the COM class identity.
     ''' </summary>
     Public Const ClassId As String = "A663AFA6-BE93-47EC-9CAF-540FC1A7FBA3"
     Public Const InterfaceId As String = "F08CD0EF-FE9F-4301-AB71-CDD7522ABECB"
