@@ -1,7 +1,5 @@
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-ComClass("72476E99-62F7-4BD4-A0A3-81B1F5898CAC", "F4881F89-3E08-45CB-A9F8-CBA6F937463C", "A1F19FE1-6E72-47E6-83C6-3E8499B176E7"), _
-Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated(), _
-System.Runtime.InteropServices.ProgId("LorvoNia.PageIndexPropertyPage")> Partial Public Class PageIndexPropertyPage
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class PageIndexPropertyPage
     Inherits System.Windows.Forms.UserControl
     Implements ESRI.ArcGIS.Framework.IComPropertyPage
 
@@ -14,6 +12,24 @@ System.Runtime.InteropServices.ProgId("LorvoNia.PageIndexPropertyPage")> Partial
         End If
         ' Runs on both paths so the base control also releases its resources.
         MyBase.Dispose(disposing)
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container()
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
     End Sub
 
 End Class

@@ -1,6 +1,4 @@
-<ComClass(TOCWindow.ClassId, TOCWindow.InterfaceId, TOCWindow.EventsId), _
- System.Runtime.InteropServices.ProgId("DormeNia.TOCWindow")> _
-Public Class TOCWindow
+Partial Public Class TOCWindow
     Inherits System.Windows.Forms.UserControl
     Implements ESRI.ArcGIS.Framework.IDockableWindowDef
 
@@ -12,11 +10,10 @@ Public Class TOCWindow
     Public Const EventsId As String = "C0917A74-02D3-4F17-BC2D-2887027FE28D"
 
 #Region "Base Implementation"
-    Dim m_caption As String
+    Dim m_caption As String = "TOC Layout Facilitator"
 
     Public ReadOnly Property Caption() As String Implements ESRI.ArcGIS.Framework.IDockableWindowDef.Caption
         Get
-            ' Nothing until SetCaption is called.
             Return m_caption
         End Get
     End Property

@@ -23,38 +23,6 @@ Partial Public Class TOCWindow 'for code on Interfaces see VisGrid example
 		myID.Value = "{F5B05993-4898-461E-BD8C-DC3A3B13E47C}"
 	End Sub
 
-	Public ReadOnly Property Caption() As String Implements IDockableWindowDef.Caption
-		Get
-			Caption = "TOC Layout Facilitator"
-		End Get
-	End Property
-
-	Public ReadOnly Property ChildHWND As Integer Implements IDockableWindowDef.ChildHWND
-		Get
-			' Reading Handle creates the control's window if it does not exist yet, and the host
-			' docks that window.
-			ChildHWND = Me.Handle.ToInt32
-		End Get
-	End Property
-
-	Public ReadOnly Property Name() As String Implements IDockableWindowDef.Name
-		Get
-			Name = "TOC Layout Facilitator Window"
-		End Get
-	End Property
-
-	Public ReadOnly Property UserData() As Object Implements IDockableWindowDef.UserData
-		Get
-			UserData = Nothing
-		End Get
-	End Property
-
-	Public Sub OnCreate(ByVal hook As Object) Implements ESRI.ArcGIS.Framework.IDockableWindowDef.OnCreate
-	End Sub
-
-	Public Sub OnDestroy() Implements ESRI.ArcGIS.Framework.IDockableWindowDef.OnDestroy
-	End Sub
-
 	''' <summary>
 	''' This is not part of IDockableWindowDef. Every call returns the same UID object built in New.
 	''' </summary>

@@ -164,8 +164,7 @@ Partial Public Class GridWizardWindow
 
             'go down then across (use numerical if alphabetical done)
         ElseIf optAGPageOrderUp.Checked = True Then
-            ' In this branch i counts columns and j counts rows, but both are still passed to
-            ' CalculateGridCellName in the same argument positions as the across branch.
+            ' In this branch i counts columns and j counts rows.
             For i = 1 To NumberWide
                 For j = 1 To NumberHigh
 
@@ -200,7 +199,7 @@ Partial Public Class GridWizardWindow
                     End If
 
                     If chkAGAddPageNames.Checked = True Then
-                        CellName = CalculateGridCellName(i, j, RowIDLength, ColIDLength, CInt(txtAGStartingRowNumber.Text), CInt(txtAGStartingColumnNumber.Text), optAGRowIDTypeAlpha.Checked, optAGColIDTypeAlpha.Checked, Seperator, optAGGridIDOrderRow.Checked)
+                        CellName = CalculateGridCellName(j, i, RowIDLength, ColIDLength, CInt(txtAGStartingRowNumber.Text), CInt(txtAGStartingColumnNumber.Text), optAGRowIDTypeAlpha.Checked, optAGColIDTypeAlpha.Checked, Seperator, optAGGridIDOrderRow.Checked)
                     Else
                         CellName = ""
                     End If

@@ -303,6 +303,7 @@ Partial Public Class GridWizardWindow
         If pMxDoc.FocusMap.SpatialReference Is Nothing Then
             MsgBox("Coordinate System for Active Map has not been set!" & vbNewLine & vbNewLine & "You must set the map's coordinate system before using this tool.", MsgBoxStyle.Critical, "No Spatial Reference")
             pMxDoc = Nothing
+            m_bInitializing = False
             Exit Sub
         End If
         SplitContainer1.Panel2Collapsed = False
@@ -475,6 +476,7 @@ Partial Public Class GridWizardWindow
         If pMxDoc.FocusMap.SpatialReference Is Nothing Then
             MsgBox("Coordinate System for Active Map has not been set!" & vbNewLine & vbNewLine & "You must set the map's coordinate system before using this tool.", MsgBoxStyle.Critical, "No Spatial Reference")
             pMxDoc = Nothing
+            m_bInitializing = False
             Exit Sub
         End If
         SplitContainer1.Panel2Collapsed = False

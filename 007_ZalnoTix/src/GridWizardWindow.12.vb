@@ -122,6 +122,7 @@ Partial Public Class GridWizardWindow
                    MsgBoxStyle.Critical, "No Spatial Reference")
             'must release this mxd as we are leaving this ButtonSplitSelected_Click event
             SplitMxd = Nothing
+            m_bInitializing = False
             Exit Sub
         End If
 

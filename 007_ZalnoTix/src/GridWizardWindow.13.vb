@@ -226,7 +226,7 @@ Partial Public Class GridWizardWindow
                         End If
                     ElseIf cmbSplitAddLocation.Text = "After Current Grid" Then
                         If DataGridViewGridList.RowCount() = 0 Then
-                            DataGridViewGridList.Rows.Add(rowOriginal)
+                            DataGridViewGridList.Rows.Add(rowNew)
                         Else
                             ' The +1 puts the cells directly below the original, whose index does
                             ' not change.
@@ -298,7 +298,7 @@ Partial Public Class GridWizardWindow
                         End If
                     ElseIf cmbSplitAddLocation.Text = "After Current Grid" Then
                         If DataGridViewGridList.RowCount() = 0 Then
-                            DataGridViewGridList.Rows.Add(rowOriginal)
+                            DataGridViewGridList.Rows.Add(rowNew)
                         Else
                             DataGridViewGridList.Rows.Insert(+GridFrameRowIndex + ((iColumn - 1) * RowCount) + (iRow - 1) + 1, rowNew)
                         End If

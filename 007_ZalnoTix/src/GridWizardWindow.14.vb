@@ -32,6 +32,7 @@ Partial Public Class GridWizardWindow
         If pMxDoc.FocusMap.SpatialReference Is Nothing Then
             MsgBox("Coordinate System for Active Map has not been set!" & vbNewLine & vbNewLine & "You must set the map's coordinate system before using this tool.", MsgBoxStyle.Critical, "No Spatial Reference")
             pMxDoc = Nothing
+            m_bInitializing = False
             Exit Sub
         End If
 
@@ -257,6 +258,7 @@ Partial Public Class GridWizardWindow
         If pMxDoc.FocusMap.SpatialReference Is Nothing Then
             MsgBox("Coordinate System for Active Map has not been set!" & vbNewLine & vbNewLine & "You must set the map's coordinate system before using this tool.", MsgBoxStyle.Critical, "No Spatial Reference")
             pMxDoc = Nothing
+            m_bInitializing = False
             Exit Sub
         End If
 
@@ -348,7 +350,7 @@ Partial Public Class GridWizardWindow
             m_application.CurrentTool = pTool
         End If
 
-        If chkEditAutoMin.Checked Then
+        If chkMoveAutoMin.Checked Then
             Me.WindowState = FormWindowState.Minimized
             Windows.Forms.Application.DoEvents()
         End If
@@ -376,7 +378,7 @@ Partial Public Class GridWizardWindow
         Dim pRow As DataGridViewRow
         Dim pPol As IGeometry
 
-        If chkAutoMinize.Checked Then
+        If chkMoveAutoMin.Checked Then
             Me.WindowState = FormWindowState.Minimized
             Windows.Forms.Application.DoEvents()
         End If
@@ -414,6 +416,7 @@ Partial Public Class GridWizardWindow
         If pMxDoc.FocusMap.SpatialReference Is Nothing Then
             MsgBox("Coordinate System for Active Map has not been set!" & vbNewLine & vbNewLine & "You must set the map's coordinate system before using this tool.", MsgBoxStyle.Critical, "No Spatial Reference")
             pMxDoc = Nothing
+            m_bInitializing = False
             Exit Sub
         End If
 

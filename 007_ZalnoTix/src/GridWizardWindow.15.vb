@@ -447,6 +447,7 @@ GetNextRecord:
         If pMxDoc.FocusMap.SpatialReference Is Nothing Then
             MsgBox("Coordinate System for Active Map has not been set!" & vbCrLf & vbCrLf & "You must set the map's coordinate system before using this tool.", MsgBoxStyle.Critical, "No Spatial Reference")
             pMxDoc = Nothing
+            m_bInitializing = False
             Exit Sub
         End If
 

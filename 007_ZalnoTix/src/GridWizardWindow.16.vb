@@ -627,10 +627,10 @@ Partial Public Class GridWizardWindow
                 TempY = Format(TempY, "#,###,##0.00")
             End If
             DataGridViewGridList.Rows.Add(CellNameString, TempX, TempY, CellWidth, CellHeight, CellScale, dCentralityTotal)
-            ' The loop ends when the exit matches the line's end point in X or in Y at 4 decimal
+            ' The loop ends when the exit matches the line's end point in X and in Y at 4 decimal
             ' places.
             FirstGrid = False
-        Loop Until (Math.Round(CenterPoint.X, 4) = Math.Round(NewToPoint.X, 4)) Or (Math.Round(CenterPoint.Y, 4) = Math.Round(NewToPoint.Y, 4))
+        Loop Until (Math.Round(CenterPoint.X, 4) = Math.Round(NewToPoint.X, 4)) And (Math.Round(CenterPoint.Y, 4) = Math.Round(NewToPoint.Y, 4))
 
     End Sub
 

@@ -395,9 +395,7 @@ Partial Public Class GridWizardWindow
 
         Next
 
-        If chkLGMergeFeatures.Checked = False Then
-            DataGridViewLGPointList.Rows.Add("Break", sFeatureName)
-        End If
+        DataGridViewLGPointList.Rows.Add("Break", sFeatureName)
 
     End Sub
 

@@ -348,7 +348,7 @@ Partial Public Class GridWizardWindow
 #Region "Event Procedures"
 
     '===================================================================== FORMCLOSING ===
-    Private Sub GridWizardWindow_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub GridWizardWindow_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Run Default ArcMap Arrow Tool
         ' Necessary if user uses the Esc key close the window - the form.close code for the X box and cancel button already run the arrow tool
         Dim arrowToolUID As New UIDClass
@@ -367,7 +367,7 @@ Partial Public Class GridWizardWindow
     '====================================================================== FORMLOAD ===
 
     Private Sub GridWizardWindow_Load(ByVal sender As Object, _
-                    ByVal e As System.EventArgs)
+                    ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The tool panels live in Panel2, which stays collapsed until a grid tool is started.
         SplitContainer1.Panel2Collapsed = True

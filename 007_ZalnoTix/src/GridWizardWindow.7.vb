@@ -87,7 +87,6 @@ Partial Public Class GridWizardWindow
             'Create the rectangle from the origin, height, width and rotation
             pGeometry = CreateRectFromOriginAndSize(CDbl(row.Cells(1).Value), CDbl(row.Cells(2).Value), CDbl(row.Cells(3).Value), CDbl(row.Cells(4).Value), CDbl(row.Cells(6).Value))
 
-            pFeatureBuffer.Shape = pGeometry
             If bProject = True Then
                 'Project Geometry to that of mapframe
                 pGeometry.SpatialReference = pSpatialReference2
@@ -95,6 +94,7 @@ Partial Public Class GridWizardWindow
                 ' data frame's reference as the source.
                 pGeometry.Project(pSpatialReference1)
             End If
+            pFeatureBuffer.Shape = pGeometry
 
 
             'Create the page number, name and scale attributes
@@ -139,8 +139,8 @@ Partial Public Class GridWizardWindow
         pWorkspaceEdit.StopEditing(True)
         ' COM references are released here rather than left to garbage collection, so the cursor
         ' and the edit workspace are let go as soon as editing stops.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(pInsertCursor)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(pWorkspaceEdit)
+        If System.Runtime.InteropServices.Marshal.IsComObject(pInsertCursor) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(pInsertCursor)
+        If System.Runtime.InteropServices.Marshal.IsComObject(pWorkspaceEdit) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(pWorkspaceEdit)
         pInsertCursor = Nothing
         pWorkspaceEdit = Nothing
 

@@ -35,6 +35,7 @@ Partial Public Class GridWizardWindow
       MsgBox("Coordinate System for Active Map has not been set!" & vbCrLf & _
              vbCrLf & "You must set the map's coordinate system before using this tool.", MsgBoxStyle.Critical, "No Spatial Reference")
       pMxDocument = Nothing
+      m_bInitializing = False
       Exit Sub
     End If
 

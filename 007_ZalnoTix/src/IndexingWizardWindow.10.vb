@@ -60,7 +60,7 @@ Partial Public Class IndexingWizardWindow
         If pFields Is Nothing Then
             pFields = New Fields
             pFieldsEdit = pFields
-            pFieldsEdit.FieldCount = lstListingFields.Items.Count
+            pFieldsEdit.FieldCount = lstListingFields.Items.Count + 1
 
             pField = New Field
             pFieldEdit = pField
@@ -81,7 +81,7 @@ Partial Public Class IndexingWizardWindow
                     .Type = esriFieldType.esriFieldTypeString
                 End With
 
-                pFieldsEdit.Field(i) = pField
+                pFieldsEdit.Field(i + 1) = pField
             Next i
 
         End If

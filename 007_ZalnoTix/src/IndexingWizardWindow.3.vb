@@ -138,6 +138,7 @@ Partial Public Class IndexingWizardWindow
 		
         oNodeCollection = MakeNodeCollection(tvwLayouts.Nodes)
         If oNodeCollection Is Nothing Then
+            If ChkPauseDrawing.Checked = True Then pMxApp.PauseDrawing = False
             Exit Sub
         End If
 
@@ -172,6 +173,7 @@ Partial Public Class IndexingWizardWindow
 		End If
 
         If j = 0 Then
+            If ChkPauseDrawing.Checked = True Then pMxApp.PauseDrawing = False
             Exit Sub
         End If
 
@@ -494,7 +496,7 @@ Partial Public Class IndexingWizardWindow
 	End Sub
 	
 	
-	Private Sub chkIndexPolygonLayer_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkIndexPolygonLayer.CheckStateChanged
+	Private Sub chkIndexPolygonLayer_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkIndexPolygonLayer.CheckedChanged
 		' Control events are ignored while the form is being filled so the form is not updated
 		' part way through.
 		If m_bInitializing Then Exit Sub
@@ -542,21 +544,21 @@ Partial Public Class IndexingWizardWindow
 						' the active template are copied into the tree.
 						If oNodeTemplate.Name = Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(Me.m_sActiveKey)) Then
 							Call tvwLayouts.Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
-                            Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+                            Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
 						End If
 					ElseIf oNodeTemplate.ImageIndex = 7 Then        'SeriesLayout
 						If Me.m_pBookLayoutManager.ParentBookKey(oNodeTemplate.Name) = Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(Me.m_sActiveKey)) Then
-							' Find(...).Item(0) throws if the parent is not in the tree yet, so
+							' Find(...)(0) throws if the parent is not in the tree yet, so
 							' the node collection must list parents before their children.
-							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True).Item(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
-                            Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True)(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
+                            Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
 						End If
 					ElseIf oNodeTemplate.ImageIndex = 8 Then    'SectionTemplate
 						If Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(oNodeTemplate.Name)) = Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(Me.m_sActiveKey)) Then
-							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True).Item(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
-							Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True)(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
+							Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
 							If oNodeTemplate.Name = Me.m_sActiveKey Then
-								Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).NodeFont = New System.Drawing.Font(Me.tvwLayouts.Font, System.Drawing.FontStyle.Bold)
+								Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).NodeFont = New System.Drawing.Font(Me.tvwLayouts.Font, System.Drawing.FontStyle.Bold)
 							End If
 							' Each section template has to be activated before its maps can be
 							' read. This changes the active layout, which is restored at the end
@@ -573,7 +575,7 @@ Partial Public Class IndexingWizardWindow
 									' Data frame nodes use image 11, and their key is the template
 									' key plus "DATAFRAME" plus the map index. Maps with no layers
 									' are skipped because they have nothing to index.
-									Call Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).Nodes.Add(oNodeTemplate.Name & "DATAFRAME" & id, pMaps.Item(id).Name, 11)
+									Call Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).Nodes.Add(oNodeTemplate.Name & "DATAFRAME" & id, pMaps.Item(id).Name, 11)
 								End If
 							Next 
 						End If
@@ -587,18 +589,18 @@ Partial Public Class IndexingWizardWindow
 					If oNodeTemplate.ImageIndex = 6 Then 'Book
 						If oNodeTemplate.Name = Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(Me.m_sActiveKey)) Then
 							Call tvwLayouts.Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
-							Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+							Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
 						End If
 					ElseIf oNodeTemplate.ImageIndex = 7 Then        'SeriesLayout
 						If Me.m_pBookLayoutManager.ParentBookKey(oNodeTemplate.Name) = Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(Me.m_sActiveKey)) Then
-							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True).Item(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
-							Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
+							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True)(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
+							Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000011)
 						End If
 					ElseIf oNodeTemplate.ImageIndex = 8 Then        'SectionTemplate
 						If Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(oNodeTemplate.Name)) = Me.m_pBookLayoutManager.ParentBookKey(Me.m_pBookLayoutManager.ParentSectionKey(Me.m_sActiveKey)) Then
-							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True).Item(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
+							Call tvwLayouts.Nodes.Find(oNodeTemplate.Parent.Name, True)(0).Nodes.Add(oNodeTemplate.Name, oNodeTemplate.Text, oNodeTemplate.ImageIndex)
 							If oNodeTemplate.Name = Me.m_sActiveKey Then
-								Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True).Item(0).NodeFont = New System.Drawing.Font(Me.tvwLayouts.Font, System.Drawing.FontStyle.Bold)
+								Me.tvwLayouts.Nodes.Find(oNodeTemplate.Name, True)(0).NodeFont = New System.Drawing.Font(Me.tvwLayouts.Font, System.Drawing.FontStyle.Bold)
 							End If
 						End If
 					End If
@@ -643,7 +645,7 @@ Partial Public Class IndexingWizardWindow
             If Me.chkShowDataFrames.CheckState = 1 Then
                 ' " (Active)" is added only when data frames are shown and the active layout had
                 ' to be restored.
-                Me.tvwLayouts.Nodes.Find(m_sActiveKey, True).Item(0).Text = Me.tvwLayouts.Nodes.Find(m_sActiveKey, True).Item(0).Text & " (Active)"
+                Me.tvwLayouts.Nodes.Find(m_sActiveKey, True)(0).Text = Me.tvwLayouts.Nodes.Find(m_sActiveKey, True)(0).Text & " (Active)"
             End If
         End If
 		

@@ -34,7 +34,7 @@ Partial Public Class IndexingWizardWindow
     ''' vPageCount is 1, each page of the active template in a map book section, or pages 1 to
     ''' vPageCount of a layout series. pMapKeys is read with the keys "1" to Count.
     ''' </summary>
-    Private Sub IndexLayout(ByRef pMapKeys As IPropertySet, ByRef vPageCount As Object, ByRef pSectionPageTemplateKeys As Collection)
+    Private Sub IndexLayout(ByRef pMapKeys As IPropertySet, ByRef vPageCount As Object, Optional ByRef pSectionPageTemplateKeys As Collection = Nothing)
         Dim i As Object
         Dim j As Object
         Dim k As Object
@@ -67,6 +67,7 @@ Partial Public Class IndexingWizardWindow
         Dim vLocPage As Integer
         Dim vSectionStartPage As Integer
         Dim vInSerPage As Integer
+        Dim vMapPageOffset As Integer
         'First here we just have to get the page that is the start of the section
         If m_bIsMapBook Then
             pCurrentPageLayoutSectionKey = CType(m_pTOCLayoutsManager.ActiveKey, String)
@@ -139,6 +140,7 @@ Partial Public Class IndexingWizardWindow
                         ' Frames that are not on the layout are skipped entirely.
                         If MapIsOnLayout(pMapFrame) Then
                             vIsMapSeries = False
+                            vMapPageOffset = vInSerPage
                             pMapSeriesManager = New FENDEVEXMapSeries.FENDEVEXMapSeriesManager
                             If pMapSeriesManager.IsMapSeriesFrame(pMapFrame) Then
                                 If pMapSeriesManager.CanDrawPages(pMapFrame) Then
@@ -149,7 +151,7 @@ Partial Public Class IndexingWizardWindow
                                     ' Shifts the serial page number by the series' starting page.
                                     ' A StartingPage of 1 leaves it unchanged, and a StartingPage
                                     ' of 5 adds 4.
-                                    vInSerPage += CInt(vStartPage) - 1
+                                    vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
                                     ' A single page always shows page 1 of a map series.
                                     pPageFeature = pMapSeriesManager.GetPageFeature(CInt(1))
                                     pPageLayers = pMapSeriesManager.IndexLayer
@@ -161,7 +163,7 @@ Partial Public Class IndexingWizardWindow
                                     pPageLayers = Nothing
                                 End If
                             End If
-                            IndexMap(pMapFrame, 1, vInSerPage, vIsMapSeries, pPageLayers, pPageFeature)
+                            IndexMap(pMapFrame, 1, vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
 
                         End If
                     End If
@@ -223,13 +225,14 @@ Partial Public Class IndexingWizardWindow
                                 pMapFrame = General_Functions.FindDataFrame(pDocument, pMap.Name)
                                 If MapIsOnLayout(pMapFrame) Then
                                     vIsMapSeries = False
+                                    vMapPageOffset = vInSerPage
                                     pMapSeriesManager = New FENDEVEXMapSeries.FENDEVEXMapSeriesManager
                                     If pMapSeriesManager.IsMapSeriesFrame(pMapFrame) Then
                                         If pMapSeriesManager.CanDrawPages(pMapFrame) Then
                                             pMapSeriesManager.SetMapFrame(pMapFrame)
                                             vIsMapSeries = True
                                             vStartPage = pMapSeriesManager.StartingPage
-                                            vInSerPage += CInt(vStartPage) - 1
+                                            vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
                                             ' A local page within the series range maps straight
                                             ' to that series page. Pages past it are looked up
                                             ' through the thematic series below.
@@ -271,7 +274,7 @@ Partial Public Class IndexingWizardWindow
 
                                     ' The page argument is the entry's position in the section
                                     ' list, not its local page.
-                                    IndexMap(pMapFrame, CInt(i), vInSerPage, vIsMapSeries, pPageLayers, pPageFeature)
+                                    IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
                                 End If
 
 
@@ -310,6 +313,7 @@ Partial Public Class IndexingWizardWindow
                         If MapIsOnLayout(pMapFrame) Then
 
                             vIsMapSeries = False
+                            vMapPageOffset = vInSerPage
                             pMapSeriesManager = New FENDEVEXMapSeries.FENDEVEXMapSeriesManager
                             If pMapSeriesManager.IsMapSeriesFrame(pMapFrame) Then
 
@@ -317,7 +321,7 @@ Partial Public Class IndexingWizardWindow
                                     pMapSeriesManager.SetMapFrame(pMapFrame)
                                     vIsMapSeries = True
                                     vStartPage = pMapSeriesManager.StartingPage
-                                    vInSerPage += CInt(vStartPage) - 1
+                                    vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
                                     If i <= pMapSeriesManager.PageCount Then
                                         pPageFeature = pMapSeriesManager.GetPageFeature(CLng(i))
                                         pPageLayers = pMapSeriesManager.IndexLayer
@@ -346,7 +350,7 @@ Partial Public Class IndexingWizardWindow
                                 End If
                             End If
 
-                            IndexMap(pMapFrame, CInt(i), vInSerPage, vIsMapSeries, pPageLayers, pPageFeature)
+                            IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
 
                         End If
 

@@ -17,8 +17,7 @@ Partial Public Class IndexingWizardWindow
     ''' <summary>
     ''' Indexes the chosen layers against one map frame. It works against each visible index grid
     ''' cell, the whole frame boundary, or each feature of the polygon layer. The boundary option
-    ''' takes precedence over the polygon option. SectionPageNumberOffset is overwritten with the
-    ''' incoming PageNumber before any indexing.
+    ''' takes precedence over the polygon option.
     ''' </summary>
     Private Sub IndexMap(ByRef pMapFrame As IMapFrame, ByRef PageNumber As Integer, ByRef SectionPageNumberOffset As Integer, ByRef bIsMapSeries As Boolean, ByRef pMapSeriesIndexLayer As IFeatureLayer, ByRef pMapSeriesPageFeature As IFeature)
         Dim nLayer As Integer
@@ -59,8 +58,6 @@ Partial Public Class IndexingWizardWindow
         Dim CurFilter As IQueryFilter
 
         pMap = pMapFrame.Map
-        ' Callers get the offset back through ByRef, set to the page number this map started on.
-        SectionPageNumberOffset = PageNumber
         found = False
         'find out if any indexing layers are visible
 

@@ -742,7 +742,7 @@ Partial Public Class IndexingWizardWindow
         ' Releases repeatedly until the count reaches zero, so the cursor is let go now rather
         ' than whenever the runtime collects it.
         Do
-            iReturn = System.Runtime.InteropServices.Marshal.ReleaseComObject(pCursor)
+            If System.Runtime.InteropServices.Marshal.IsComObject(pCursor) Then iReturn = System.Runtime.InteropServices.Marshal.ReleaseComObject(pCursor)
         Loop While iReturn > 0
 
     End Sub

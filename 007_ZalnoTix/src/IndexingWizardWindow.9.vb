@@ -655,7 +655,7 @@ Partial Public Class IndexingWizardWindow
 
         Dim MarshalRCount As Integer = 0
         Do
-            MarshalRCount = System.Runtime.InteropServices.Marshal.ReleaseComObject(pRowBufferCursor)
+            If System.Runtime.InteropServices.Marshal.IsComObject(pRowBufferCursor) Then MarshalRCount = System.Runtime.InteropServices.Marshal.ReleaseComObject(pRowBufferCursor)
         Loop While MarshalRCount > 0
 
     End Sub

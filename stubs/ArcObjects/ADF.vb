@@ -1,5 +1,6 @@
 ' Stand-in for ArcObjects (ESRI.ArcGIS.ADF, ESRI.ArcGIS.ADF.CATIDs, ESRI.ArcGIS.ADF.BaseClasses): ArcMap's object library cannot be had here.
-' Only the types and members that the add-in calls, doing their work for real.
+' Only the types and members that the add-in calls, doing their work for real: the base classes
+' of ArcMap commands and tools, which the stand-in ArcMap creates, asks and clicks.
 Namespace ESRI.ArcGIS.ADF
     Friend Class _placeholder
     End Class
@@ -30,6 +31,21 @@ Namespace ESRI.ArcGIS.ADF.BaseClasses
         Protected m_message As String
         Protected m_name As String
         Protected m_toolTip As String
+        Public Overridable ReadOnly Property Caption As String
+            Get
+                Return m_caption
+            End Get
+        End Property
+        Public Overridable ReadOnly Property Tooltip As String
+            Get
+                Return m_toolTip
+            End Get
+        End Property
+        Public Overridable ReadOnly Property Message As String
+            Get
+                Return m_message
+            End Get
+        End Property
         Public MustOverride Sub OnCreate(ByVal hook As Object)
         Public Overridable Sub OnClick()
         End Sub
@@ -54,6 +70,21 @@ Namespace ESRI.ArcGIS.ADF.BaseClasses
         Protected m_name As String
         Protected m_toolTip As String
         Protected m_cursor As System.Windows.Forms.Cursor
+        Public Overridable ReadOnly Property Caption As String
+            Get
+                Return m_caption
+            End Get
+        End Property
+        Public Overridable ReadOnly Property Tooltip As String
+            Get
+                Return m_toolTip
+            End Get
+        End Property
+        Public Overridable ReadOnly Property Message As String
+            Get
+                Return m_message
+            End Get
+        End Property
         Public MustOverride Sub OnCreate(ByVal hook As Object)
         Public Overridable Sub OnClick()
         End Sub
