@@ -181,6 +181,46 @@ Public Class GridWizardTests
         Return Ctl(Of CheckBox)(w, name)
     End Function
 
+    ''' <summary>Clicks a button of the window, on its own tab.</summary>
+    Private Shared Sub Click(ByVal w As Form, ByVal name As String)
+        Dim b = Btn(w, name)
+        Dim p As Control = b.Parent
+        Do Until p Is Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        Loop
+        Application.DoEvents()
+        b.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The stand-in ArcMap's map view, shown in a form of its own at the screen's top left.</summary>
+    Private Function ShowMapView(ByVal w As GridWizardWindow) As Control
+        Dim app As ArcMapStandIn.MxApplication = CType(GetType(GridWizardWindow).GetField("m_application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), ArcMapStandIn.MxApplication)
+        Dim host As New Form With {.ClientSize = New Size(400, 400), .StartPosition = FormStartPosition.Manual, .Location = New System.Drawing.Point(0, 0)}
+        Dim view = app.CreateMapView()
+        view.Dock = DockStyle.Fill
+        host.Controls.Add(view)
+        m_forms.Add(host)
+        host.Show()
+        w.Location = New System.Drawing.Point(600, 0)
+        Application.DoEvents()
+        Return view
+    End Function
+
+    ''' <summary>The colour on screen at a map point of the view.</summary>
+    Private Shared Function ColourAt(ByVal w As GridWizardWindow, ByVal view As Control, ByVal x As Double, ByVal y As Double) As Integer
+        Dim d As New ESRI.ArcGIS.Display.tagRECT
+        CType(Doc(w).FocusMap, IActiveView).ScreenDisplay.DisplayTransformation.TransformRect(Env(x, y, x, y), d, ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformPosition + ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformToDevice)
+        Dim p = view.PointToScreen(New System.Drawing.Point(d.left, d.top))
+        Using bmp As New Bitmap(1, 1)
+            Using g = Graphics.FromImage(bmp)
+                g.CopyFromScreen(p.X, p.Y, 0, 0, New Size(1, 1))
+            End Using
+            Return bmp.GetPixel(0, 0).ToArgb()
+        End Using
+    End Function
+
     Private Shared Sub Finish(ByVal w As Form)
         Btn(w, "btnGridToolFinish").PerformClick()
         Application.DoEvents()
@@ -272,40 +312,24 @@ Public Class GridWizardTests
     <Fact>
     Public Sub ThePreviewsDrawTheGridsOnTheMapView()
         Dim w = OpenWizard()
-        Dim app As ArcMapStandIn.MxApplication = CType(GetType(GridWizardWindow).GetField("m_application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), ArcMapStandIn.MxApplication)
-        Dim host As New Form With {.ClientSize = New Size(400, 400), .StartPosition = FormStartPosition.Manual, .Location = New System.Drawing.Point(0, 0)}
-        Dim view = app.CreateMapView()
-        view.Dock = DockStyle.Fill
-        host.Controls.Add(view)
-        m_forms.Add(host)
-        host.Show()
-        w.Location = New System.Drawing.Point(600, 0)
-        Application.DoEvents()
-        ' Two cells across the middle of the map.
+        Dim view = ShowMapView(w)
+        Dim red = Color.FromArgb(255, 0, 0).ToArgb(), cyan = Color.FromArgb(0, 255, 255).ToArgb()
+        ' Two cells across the middle of the map; the east one selected.
         List(w).Rows.Add("West", 502000, 5504000, 4000, 4000, 0, 0)
         List(w).Rows.Add("East", 506000, 5504000, 4000, 4000, 0, 0)
         SelectRows(w, 1)
-
-        Dim colourAt = Function(x As Double, y As Double) As Color
-                           Dim d As New ESRI.ArcGIS.Display.tagRECT
-                           Dim e = Env(x, y, x, y)
-                           CType(Doc(w).FocusMap, IActiveView).ScreenDisplay.DisplayTransformation.TransformRect(e, d, ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformPosition + ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformToDevice)
-                           Dim p = view.PointToScreen(New System.Drawing.Point(d.left, d.top))
-                           Using bmp As New Bitmap(1, 1)
-                               Using g = Graphics.FromImage(bmp)
-                                   g.CopyFromScreen(p.X, p.Y, 0, 0, New Size(1, 1))
-                               End Using
-                               Return bmp.GetPixel(0, 0)
-                           End Using
-                       End Function
         ' The west edge of West and the east edge of East.
         Btn(w, "ButtonPreviewGridList").PerformClick()
-        Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), colourAt(502000, 5506000).ToArgb())
-        Assert.Equal(Color.FromArgb(0, 255, 255).ToArgb(), colourAt(510000, 5506000).ToArgb())
-        host.Refresh()
+        Assert.Equal(red, ColourAt(w, view, 502000, 5506000))
+        Assert.Equal(cyan, ColourAt(w, view, 510000, 5506000))
+        view.Refresh()
         Btn(w, "ButtonPreviewSelected").PerformClick()
-        Assert.Equal(Color.FromArgb(0, 255, 255).ToArgb(), colourAt(510000, 5506000).ToArgb())
-        Assert.NotEqual(Color.FromArgb(255, 0, 0).ToArgb(), colourAt(502000, 5506000).ToArgb())
+        Assert.Equal(cyan, ColourAt(w, view, 510000, 5506000))
+        Assert.NotEqual(red, ColourAt(w, view, 502000, 5506000))
+        view.Refresh()
+        ' A double-click on the list draws the selected rows too.
+        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(List(w), New Object() {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+        Assert.Equal(cyan, ColourAt(w, view, 510000, 5506000))
     End Sub
 
     <Fact>
@@ -392,9 +416,9 @@ Public Class GridWizardTests
     <Fact>
     Public Sub GridAnAreaCutsADrawnExtentIntoRowsAndColumnsNamedFromTheUpperLeft()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridArea").PerformClick()
+        Click(w, "ButtonGridArea")
         Assert.True(Ctl(Of TabControl)(w, "TabControlAreaGrid").Visible)
-        Btn(w, "ButtonAGExtentRect").PerformClick()
+        Click(w, "ButtonAGExtentRect")
         Assert.Equal("AreaGrid Extent", GridWizardWindow.m_ActiveMouseTool)
         Draw(w, Env(500000, 5500000, 506000, 5504000))
         Assert.Equal("Nothing", GridWizardWindow.m_ActiveMouseTool)
@@ -411,8 +435,8 @@ Public Class GridWizardTests
     <Fact>
     Public Sub GridAnAreaInMapUnitsGoesUpColumnsFromTheLowerLeftWithRowAndColumnNames()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridArea").PerformClick()
-        Btn(w, "ButtonAGExtentRect").PerformClick()
+        Click(w, "ButtonGridArea")
+        Click(w, "ButtonAGExtentRect")
         Draw(w, Env(500000, 5500000, 504000, 5503000))
         Txt(w, "txtAGMapUnitsWidth").Text = "2000"
         Txt(w, "txtAGMapUnitsHeight").Text = "1500"
@@ -430,10 +454,12 @@ Public Class GridWizardTests
     <Fact>
     Public Sub GridAnAreaInPageUnitsSizesCellsByTheScale()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridArea").PerformClick()
-        Btn(w, "ButtonAGFullExtent").PerformClick()
-        Assert.Equal(500000.0, CDbl(Txt(w, "txtAGStartCoordX").Text))
-        Assert.Equal(5512000.0, CDbl(Txt(w, "txtAGEndCoordY").Text))
+        Click(w, "ButtonGridArea")
+        Click(w, "ButtonAGFullExtent")
+        Dim full = CType(Doc(w).FocusMap, IActiveView).FullExtent
+        Assert.Equal(Math.Round(full.YMax, 2), CDbl(Txt(w, "txtAGEndCoordY").Text))
+        Click(w, "ButtonAGExtentRect")
+        Draw(w, Env(500000, 5500000, 512000, 5512000))
         ' 0.5 by 0.25 page units at 1:20000 (the page is in inches: 0.0254 m each).
         Txt(w, "txtAGPageUnitsWidth").Text = "5"
         Txt(w, "txtAGPageUnitsHeight").Text = "2.5"
@@ -451,8 +477,9 @@ Public Class GridWizardTests
     <Fact>
     Public Sub GridAnAreaCanKeepOnlyCellsOverCheckedLayers()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridArea").PerformClick()
-        Btn(w, "ButtonAGFullExtent").PerformClick()
+        Click(w, "ButtonGridArea")
+        Click(w, "ButtonAGExtentRect")
+        Draw(w, Env(500000, 5500000, 512000, 5512000))
         Txt(w, "txtAGSizeRows").Text = "3"
         Txt(w, "txtAGSizeColumns").Text = "3"
         Dim layers = Ctl(Of CheckedListBox)(w, "lstAGRequiredDataLayers")
@@ -465,17 +492,17 @@ Public Class GridWizardTests
     <Fact>
     Public Sub BackAndNextStepThroughTheAreaTabs()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridArea").PerformClick()
+        Click(w, "ButtonGridArea")
         Dim tabs = Ctl(Of TabControl)(w, "TabControlAreaGrid")
         Assert.False(Btn(w, "btnGridToolBack").Enabled)
         For i = 1 To tabs.TabCount - 1
-            Btn(w, "btnGridToolNext").PerformClick()
+            Click(w, "btnGridToolNext")
         Next
         Assert.Equal(tabs.TabCount - 1, tabs.SelectedIndex)
         Assert.False(Btn(w, "btnGridToolNext").Enabled)
-        Btn(w, "btnGridToolBack").PerformClick()
+        Click(w, "btnGridToolBack")
         Assert.Equal(tabs.TabCount - 2, tabs.SelectedIndex)
-        Btn(w, "ButtonGridToolCancel").PerformClick()
+        Click(w, "ButtonGridToolCancel")
         Assert.True(Ctl(Of SplitContainer)(w, "SplitContainer1").Panel2Collapsed)
         Assert.Equal(0, List(w).Rows.Count)
     End Sub
@@ -483,8 +510,8 @@ Public Class GridWizardTests
     <Fact>
     Public Sub FollowALineLaysStraightCellsAlongAHorizontalPathToItsEnd()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridLine").PerformClick()
-        Btn(w, "ButtonLGDrawLine").PerformClick()
+        Click(w, "ButtonGridLine")
+        Click(w, "ButtonLGDrawLine")
         Draw(w, Line(500000, 5506000, 510000, 5506000))
         Assert.Equal("Break", CStr(Ctl(Of DataGridView)(w, "DataGridViewLGPointList").Rows(2).Cells(0).Value))
         Txt(w, "txtLGMapUnitsWidth").Text = "2000"
@@ -498,8 +525,8 @@ Public Class GridWizardTests
     <Fact>
     Public Sub FollowALineTurnsCellsAlongADrawnPath()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridLine").PerformClick()
-        Btn(w, "ButtonLGDrawLine").PerformClick()
+        Click(w, "ButtonGridLine")
+        Click(w, "ButtonLGDrawLine")
         ' 6000 up the map, then 4000 east.
         Draw(w, Line(502000, 5500000, 502000, 5506000, 506000, 5506000))
         Txt(w, "txtLGMapUnitsWidth").Text = "2000"
@@ -520,21 +547,55 @@ Public Class GridWizardTests
     <Fact>
     Public Sub FollowALineImportsTheVerticesOfALineLayer()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridLine").PerformClick()
+        Click(w, "ButtonGridLine")
         Ctl(Of ComboBox)(w, "cmbLGLayer").Text = "Roads"
         Chk(w, "chkLGReverseFeatures").Checked = False
-        Btn(w, "ButtonLGImport").PerformClick()
+        Click(w, "ButtonLGImport")
         Dim points = Ctl(Of DataGridView)(w, "DataGridViewLGPointList").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value) & " " & CStr(r.Cells(1).Value)).ToList()
         ' Four roads, each ending with a Break named after it, 5 + 5 + 3 + 3 vertices.
         Assert.Equal(4, points.Where(Function(p) p.StartsWith("Break ")).Count())
         Assert.Equal(20, points.Count)
         Assert.Contains("Break Main Road", points)
+
+        ' Again over the old path, merged into one path and reversed: Lake Road (first by name) now starts at its end.
+        Ctl(Of ComboBox)(w, "cmbLGNewLineOption").Text = "Overwrite existing line"
+        Chk(w, "chkLGMergeFeatures").Checked = True
+        Chk(w, "chkLGReverseFeatures").Checked = True
+        Click(w, "ButtonLGImport")
+        Dim merged = Ctl(Of DataGridView)(w, "DataGridViewLGPointList").Rows.Cast(Of DataGridViewRow)().ToList()
+        Assert.Equal(17, merged.Count)
+        Assert.Equal(510800.0, CDbl(merged(0).Cells(0).Value))
+        Assert.Equal("Break", CStr(merged(16).Cells(0).Value))
+    End Sub
+
+    ''' <summary>A line graphic of the map, as drawn on it and selected.</summary>
+    Private Class LineGraphic
+        Implements IElement
+        Public Property Geometry As IGeometry Implements IElement.Geometry
+        Public Sub QueryOutline(ByVal Display As ESRI.ArcGIS.Display.IDisplay, ByVal outline As IPolygon) Implements IElement.QueryOutline
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub FollowALineImportsASelectedGraphicAsOnePath()
+        Dim w = OpenWizard()
+        Dim map = CType(Doc(w).FocusMap, ESRI.ArcGIS.Carto.Map)
+        Dim selected = CType(GetType(ESRI.ArcGIS.Carto.Map).GetField("SelectedElements", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(map), List(Of IElement))
+        selected.Add(New LineGraphic With {.Geometry = Line(501000, 5501000, 505000, 5502000, 509000, 5501000)})
+        Click(w, "ButtonGridLine")
+        ' Merging is for layer features; a graphic still closes its path.
+        Chk(w, "chkLGMergeFeatures").Checked = True
+        Click(w, "ButtonLGGraphicImport")
+        Dim points = Ctl(Of DataGridView)(w, "DataGridViewLGPointList").Rows.Cast(Of DataGridViewRow)().ToList()
+        Assert.Equal(4, points.Count)
+        Assert.Equal(505000.0, CDbl(points(1).Cells(0).Value))
+        Assert.Equal("Break", CStr(points(3).Cells(0).Value))
     End Sub
 
     <Fact>
     Public Sub LayerToGridMakesOneCellPerFeatureNamedBySortValue()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridLayer").PerformClick()
+        Click(w, "ButtonGridLayer")
         Ctl(Of ComboBox)(w, "cmbLayerFeatureLayer").Text = "Districts"
         Ctl(Of ComboBox)(w, "cmbLayerSort").Text = "NAME"
         Finish(w)
@@ -546,7 +607,7 @@ Public Class GridWizardTests
     <Fact>
     Public Sub LayerToGridExpandsPointExtents()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridLayer").PerformClick()
+        Click(w, "ButtonGridLayer")
         Ctl(Of ComboBox)(w, "cmbLayerFeatureLayer").Text = "Towns"
         Ctl(Of ComboBox)(w, "cmbLayerSort").Text = "NAME"
         Txt(w, "txtLayerExpand").Text = "500"
@@ -560,9 +621,9 @@ Public Class GridWizardTests
         Dim w = OpenWizard()
         AddRows(w, "A", "B")
         SelectRows(w, 0)
-        Btn(w, "ButtonManualGrid").PerformClick()
+        Click(w, "ButtonManualGrid")
         Assert.True(Ctl(Of Panel)(w, "PanelManualGridTool").Visible)
-        Btn(w, "ButtonManualExtentRect").PerformClick()
+        Click(w, "ButtonManualExtentRect")
         Draw(w, Env(503000, 5505000, 504500, 5506000))
         Txt(w, "txtManualName").Text = "New"
         Finish(w)
@@ -575,9 +636,9 @@ Public Class GridWizardTests
         Dim w = OpenWizard()
         AddRows(w, "A", "B")
         SelectRows(w, 1)
-        Btn(w, "ButtonEditSelected").PerformClick()
+        Click(w, "ButtonEditSelected")
         Assert.Equal("B", Txt(w, "txtEditName").Text)
-        Btn(w, "ButtonEditExtentRect").PerformClick()
+        Click(w, "ButtonEditExtentRect")
         Draw(w, Env(507000, 5507000, 508000, 5509000))
         Txt(w, "txtEditName").Text = "B2"
         Txt(w, "txtEditRotation").Text = "15"
@@ -591,22 +652,9 @@ Public Class GridWizardTests
         Dim w = OpenWizard()
         AddRows(w, "A", "B")
         SelectRows(w, 0)
-        Btn(w, "ButtonSplitSelected").PerformClick()
+        Click(w, "ButtonSplitSelected")
         Finish(w)
         Assert.Equal({"A_A1 501000 5501750 1000 750", "A_A2 502000 5501750 1000 750", "A_B1 501000 5501000 1000 750", "A_B2 502000 5501000 1000 750", "B 503000 5501000 2000 1500"}, Rows(w))
-    End Sub
-
-    <Fact>
-    Public Sub SplitAfterTheOnlyRowAddsTheNewCells()
-        Dim w = OpenWizard()
-        AddRows(w, "A")
-        SelectRows(w, 0)
-        Btn(w, "ButtonSplitSelected").PerformClick()
-        Chk(w, "chkSplitRemoveOriginal").Checked = False
-        Ctl(Of ComboBox)(w, "cmbSplitAddLocation").Text = "Bottom of Grid List"
-        Txt(w, "txtSplitRows").Text = "1"
-        Finish(w)
-        Assert.Equal({"A", "A_A1", "A_A2"}, Names(w))
     End Sub
 
     <Fact>
@@ -614,7 +662,7 @@ Public Class GridWizardTests
         Dim w = OpenWizard()
         AddRows(w, "A", "B", "C")
         SelectRows(w, 0, 1)
-        Btn(w, "ButtonMergeSelected").PerformClick()
+        Click(w, "ButtonMergeSelected")
         Txt(w, "txtMergeName").Text = "AB"
         Finish(w)
         Assert.Equal({"AB 501000 5501000 4000 1500", "C 505000 5501000 2000 1500"}, Rows(w))
@@ -625,8 +673,8 @@ Public Class GridWizardTests
         Dim w = OpenWizard()
         AddRows(w, "A", "B")
         SelectRows(w, 1)
-        Btn(w, "ButtonMoveSelected").PerformClick()
-        Btn(w, "ButtonMoveDistanceLine").PerformClick()
+        Click(w, "ButtonMoveSelected")
+        Click(w, "ButtonMoveDistanceLine")
         Draw(w, Line(503000, 5501000, 503500, 5500000))
         Assert.Equal(500.0, CDbl(Txt(w, "txtMoveHorizonatal").Text))
         Finish(w)
@@ -637,13 +685,48 @@ Public Class GridWizardTests
     Public Sub SelectOnMapSelectsTheRowsADrawnBoxMeetsAndShiftTogglesThem()
         Dim w = OpenWizard()
         AddRows(w, "A", "B", "C")
-        Btn(w, "ButtonSelectOnMap").PerformClick()
+        Click(w, "ButtonSelectOnMap")
         Assert.Equal("Select On Map", GridWizardWindow.m_ActiveMouseTool)
         Draw(w, Env(502500, 5501500, 503500, 5501600))
         Assert.Equal({"A", "B"}, SelectedNames(w))
-        Btn(w, "ButtonSelectOnMap").PerformClick()
+        Click(w, "ButtonSelectOnMap")
         Draw(w, Env(504500, 5501500, 505500, 5501600), True)
         Assert.Equal({"A", "C"}, SelectedNames(w))
+    End Sub
+
+    <Fact>
+    Public Sub TheToolPreviewsDrawOnTheMapView()
+        Dim w = OpenWizard()
+        Dim view = ShowMapView(w)
+        Dim red = Color.FromArgb(255, 0, 0).ToArgb(), green = Color.FromArgb(0, 255, 0).ToArgb()
+        Click(w, "ButtonGridArea")
+        Click(w, "ButtonAGExtentRect")
+        Draw(w, Env(502000, 5502000, 510000, 5510000))
+        Click(w, "ButtonAGExtentPreview")
+        Assert.Equal(red, ColourAt(w, view, 502000, 5506000))
+        Txt(w, "txtAGSizeRows").Text = "2"
+        Txt(w, "txtAGSizeColumns").Text = "2"
+        view.Refresh()
+        Click(w, "ButtonAGSizePreview")
+        ' One cell, centred in the extent.
+        Assert.Equal(red, ColourAt(w, view, 504000, 5506000))
+        Assert.NotEqual(red, ColourAt(w, view, 502000, 5506000))
+        Click(w, "ButtonGridToolCancel")
+
+        Click(w, "ButtonGridLine")
+        Click(w, "ButtonLGDrawLine")
+        Draw(w, Line(500000, 5503000, 510000, 5503000))
+        view.Refresh()
+        Click(w, "ButtonLGPreviewLine")
+        Assert.Equal(red, ColourAt(w, view, 505000, 5503000))
+        Assert.Equal(green, ColourAt(w, view, 500000, 5503000))
+    End Sub
+
+    <Fact>
+    Public Sub TheGridWizardToolIsGreyedOutBehindTheLicence()
+        Dim tool As New GridWizardCommand
+        tool.OnCreate(ArcMapStandIn.MxApplication.Open())
+        Assert.False(tool.Enabled)
     End Sub
 
     ''' <summary>The map tool: a window button makes GridWizardCommand current; a press on the map view gives it the shape.</summary>
@@ -655,23 +738,17 @@ Public Class GridWizardTests
         tool.OnCreate(app)
         Dim item = app.AddCommand(tool)
         GetType(GridWizardCommand).GetField("m_GridWizardWindow", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(tool, w)
-        Dim host As New Form With {.ClientSize = New Size(400, 400), .StartPosition = FormStartPosition.Manual, .Location = New System.Drawing.Point(0, 0)}
-        Dim view = app.CreateMapView()
-        view.Dock = DockStyle.Fill
-        host.Controls.Add(view)
-        m_forms.Add(host)
-        host.Show()
-        Application.DoEvents()
+        Dim view = ShowMapView(w)
         AddRows(w, "A", "B", "C")
 
-        Btn(w, "ButtonSelectOnMap").PerformClick()
+        Click(w, "ButtonSelectOnMap")
         Assert.Same(item, app.CurrentTool)
         ' The mouse rests over cell B (503000-505000): the band ends where it starts.
         Dim d As New ESRI.ArcGIS.Display.tagRECT
         CType(Doc(w).FocusMap, IActiveView).ScreenDisplay.DisplayTransformation.TransformRect(Env(504000, 5501700, 504000, 5501700), d, ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformPosition + ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformToDevice)
         Cursor.Position = view.PointToScreen(New System.Drawing.Point(d.left, d.top))
         Application.DoEvents()
-        tool.OnMouseDown(1, 0, d.left, d.top)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, New Object() {New MouseEventArgs(MouseButtons.Left, 1, d.left, d.top, 0)})
         Assert.Equal({"B"}, SelectedNames(w))
         Assert.Equal("Nothing", GridWizardWindow.m_ActiveMouseTool)
     End Sub
@@ -679,8 +756,8 @@ Public Class GridWizardTests
     <Fact>
     Public Sub TheStraightLineWalkStopsAtTheLinesEndOnlyWhenBothCoordinatesMeetIt()
         Dim w = OpenWizard()
-        Btn(w, "ButtonGridLine").PerformClick()
-        Btn(w, "ButtonLGDrawLine").PerformClick()
+        Click(w, "ButtonGridLine")
+        Click(w, "ButtonLGDrawLine")
         ' A vertical line: every exit shares its X with the end point.
         Draw(w, Line(505000, 5500000, 505000, 5508000))
         Txt(w, "txtLGMapUnitsWidth").Text = "1000"

@@ -9,11 +9,14 @@ Imports ZalnoTix
 Public Class IndexingWizardTests
     Implements IDisposable
 
-    Private ReadOnly m_folder As String = Path.Combine(Path.GetTempPath(), "IndexingWizardTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_name As String = "IndexingWizardTests_" & Guid.NewGuid().ToString("N")
+    Private ReadOnly m_folder As String = Path.Combine(Directory.GetCurrentDirectory(), m_name)
     Private ReadOnly m_windows As New List(Of Form)
 
     Public Sub New()
         Directory.CreateDirectory(m_folder)
+        ' Create Index finds the output folder by its first file.
+        File.WriteAllText(Path.Combine(m_folder, "readme.txt"), "Indexing Wizard test output")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -149,20 +152,34 @@ Public Class IndexingWizardTests
                End Sub
     End Function
 
-    ''' <summary>A Windows path (the program's own kind) of a file in the test folder.</summary>
+    ''' <summary>A Windows path (the program's own kind, read under MONO_IOMAP=all) of a file in the test folder, relative.</summary>
     Private Function OutputFile(ByVal name As String) As String
-        Return m_folder.Replace("/", "\") & "\" & name
+        Return m_name & "\" & name
     End Function
 
-    ''' <summary>Create Index into the file; the table window it opens is closed again.</summary>
-    Private Sub CreateIndex(ByVal w As IndexingWizardWindow, ByVal file As String)
+    ''' <summary>Create Index into the file; the windows it opens (the table window) are closed again and counted, and a message box fails the test.</summary>
+    Private Function CreateIndex(ByVal w As IndexingWizardWindow, ByVal file As String) As Integer
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim messages As New List(Of String)
+        Dim watch As New Timer With {.Interval = 200}
+        AddHandler watch.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso Not before.Contains(x)).ToList()
+                                       Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       messages.Add(If(text IsNot Nothing, CStr(text.GetValue(f)), f.Text))
+                                       f.Close()
+                                   Next
+                               End Sub
         w.txtOutputFile.Text = file
+        watch.Start()
         Click(w, Ctl(Of Button)(w, "ButtonFinish"))
-        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not before.Contains(x)).ToList()
+        watch.Dispose()
+        Dim windows = Application.OpenForms.Cast(Of Form)().Where(Function(x) Not before.Contains(x)).ToList()
+        For Each f In windows
             f.Close()
         Next
-    End Sub
+        Assert.Empty(messages)
+        Return windows.Count
+    End Function
 
     ''' <summary>The rows of a dBASE file as read from the disk: field name to text, in file order.</summary>
     Private Shared Function ReadDbf(ByVal file As String) As List(Of Dictionary(Of String, String))
@@ -204,9 +221,12 @@ Public Class IndexingWizardTests
         Return w
     End Function
 
+    Private Shared Function App(ByVal w As IndexingWizardWindow) As ESRI.ArcGIS.Framework.IApplication
+        Return CType(GetType(IndexingWizardWindow).GetField("m_application", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w), ESRI.ArcGIS.Framework.IApplication)
+    End Function
+
     Private Shared Function FocusMap(ByVal w As IndexingWizardWindow) As ESRI.ArcGIS.Carto.IMap
-        Dim app = CType(GetType(IndexingWizardWindow).GetField("m_application", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w), ESRI.ArcGIS.Framework.IApplication)
-        Return CType(app.Document, ESRI.ArcGIS.ArcMapUI.IMxDocument).FocusMap
+        Return CType(App(w).Document, ESRI.ArcGIS.ArcMapUI.IMxDocument).FocusMap
     End Function
 
     Private Shared Sub SelectFeatures(ByVal w As IndexingWizardWindow, ByVal layer As String, ByVal where As String)
@@ -400,6 +420,16 @@ Public Class IndexingWizardTests
     End Sub
 
     <Fact>
+    Public Sub TheFolderDialogChoosesTheOutputTable()
+        Dim w = OpenWizard()
+
+        Using Answer(FileName(Path.Combine(m_folder, "index")))
+            Click(w, w.cmdSetNewFileName)
+        End Using
+        Assert.Equal(m_folder & "\index.dbf", w.txtOutputFile.Text)
+    End Sub
+
+    <Fact>
     Public Sub ThePlainDialogChoosesTheOutputTable()
         Dim w = OpenWizard()
         ShowTabOf(w, w.lblSetNewGridLayerAlt)
@@ -480,11 +510,15 @@ Public Class IndexingWizardTests
         Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
         Dim file = OutputFile("towns.dbf")
 
-        CreateIndex(w, file)
+        Assert.Equal(1, CreateIndex(w, file))
         Dim rows = ReadDbf(file)
         Assert.Equal(AllTowns, Column(rows, "NAME"))
         Assert.All(Column(rows, "INFO"), Sub(v) Assert.Equal("1", v))
         Assert.True(w.IsDisposed)
+        Dim tables = CType(FocusMap(w), ESRI.ArcGIS.Carto.IStandaloneTableCollection)
+        Assert.Equal(1, tables.StandaloneTableCount)
+        Assert.Equal("towns", tables.StandaloneTable(0).Name)
+        Assert.False(CType(App(w), ESRI.ArcGIS.ArcMapUI.IMxApplication2).PauseDrawing)
     End Sub
 
     <Fact>
@@ -526,9 +560,8 @@ Public Class IndexingWizardTests
         Dim file = OutputFile("cells.dbf")
 
         CreateIndex(w, file)
-        Dim rows = ReadDbf(file)
-        Assert.Equal(AllTowns, Column(rows, "NAME"))
-        Assert.All(Column(rows, "INFO"), Sub(v) Assert.Matches("^[A-Z][0-9]+$", v))
+        ' Millford lies on the line between two cells, and is in both.
+        Assert.Equal({"Ashby=1B", "Bridgeton=2B", "Kelsey=1C", "Midtown=2C", "Millford=3A", "Millford=3B", "Southam=3C"}, ReadDbf(file).Select(Function(r) r("NAME") & "=" & r("INFO")).ToArray())
     End Sub
 
     Private Function PolygonWizard(ByVal boundary As Boolean) As IndexingWizardWindow
@@ -637,16 +670,19 @@ Public Class IndexingWizardTests
         Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
         w.chkIndexPolygonLayer.Checked = True
         Using Answer(MessageText(texts))
-            CreateIndex(w, OutputFile("a.dbf"))
+            w.txtOutputFile.Text = OutputFile("a.dbf")
+            Click(w, Ctl(Of Button)(w, "ButtonFinish"))
         End Using
         w.chkIndexPolygonLayer.Checked = False
         w.txtSampleSize.Text = "many"
         Using Answer(MessageText(texts))
-            CreateIndex(w, OutputFile("b.dbf"))
+            w.txtOutputFile.Text = OutputFile("b.dbf")
+            Click(w, Ctl(Of Button)(w, "ButtonFinish"))
         End Using
         w.txtSampleSize.Text = "500"
         Using Answer(MessageText(texts))
-            CreateIndex(w, OutputFile("missing\c.dbf"))
+            w.txtOutputFile.Text = OutputFile("missing\c.dbf")
+            Click(w, Ctl(Of Button)(w, "ButtonFinish"))
         End Using
 
         Assert.Equal(3, texts.Count)
@@ -660,11 +696,31 @@ Public Class IndexingWizardTests
     <Fact>
     Public Sub NumberAwareSortingOrdersTheIndexByValue()
         Dim w = WizardFor("Towns", "[POP]")
+        w.optDataSourceLayer.Checked = True
         w.lstSortOrder.SelectedIndex = 1
         Click(w, w.cmdSortUp)
         w.chkNumberAwareSorting.Checked = True
         CreateIndex(w, OutputFile("population.dbf"))
         Assert.Equal({"950", "1800", "2100", "3300", "4200", "12400"}, Column(ReadDbf(OutputFile("population.dbf")), "INFO"))
+    End Sub
+
+    <Fact>
+    Public Sub TheExpressionButtonEditsTheColumnsExpressionWithTheLayersFields()
+        Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
+        w.optDataSourceLayer.Checked = True
+        Dim fields As New List(Of String)
+        Using Answer(Sub(f)
+                         fields.AddRange(Ctl(Of ListBox)(f, "lstFields").Items.Cast(Of Object)().Select(Function(o) o.ToString()))
+                         Ctl(Of TextBox)(f, "txtExpression").Text = "[NAME] ([POP])"
+                         ClickButton(f, "OK")
+                     End Sub)
+            Click(w, w.cmdExpression)
+        End Using
+        Assert.Contains("[POP]", fields)
+        Assert.Equal("[NAME] ([POP])", w.txtExpression.Text)
+
+        CreateIndex(w, OutputFile("expression.dbf"))
+        Assert.Equal("Ashby (2100)", ReadDbf(OutputFile("expression.dbf"))(0)("INFO"))
     End Sub
 
     <Fact>
