@@ -9,8 +9,9 @@ Imports ZalnoTix
 ''' <summary>
 ''' The Grid Wizard on the stand-in ArcMap's sample map (UTM metres, 500000-512000 by 5500000-5512000), opened as its
 ''' command opens it, behind the licence: the test creates the window and sets ArcGISApplication. Dialogs are answered
-''' from a timer.
+''' from a timer. The class runs alone, so that no other class's timer answers its dialogs, nor its timer theirs.
 ''' </summary>
+<Collection("Grid Wizard")>
 Public Class GridWizardTests
     Implements IDisposable
 
@@ -822,4 +823,8 @@ Public Class GridWizardTests
     End Sub
 #End Region
 
+End Class
+
+<CollectionDefinition("Grid Wizard", DisableParallelization:=True)>
+Public Class GridWizardCollection
 End Class
