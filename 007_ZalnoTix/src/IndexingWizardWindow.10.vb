@@ -238,16 +238,6 @@ Partial Public Class IndexingWizardWindow
 
     End Function
 
-    Public Function Env2Polygon(ByRef pEnv As IEnvelope) As IPolygon
-        Dim pPolygon As ISegmentCollection
-
-        pPolygon = New ESRI.ArcGIS.Geometry.Polygon
-        pPolygon.SetRectangle(pEnv)
-
-        Env2Polygon = pPolygon
-
-    End Function
-
     Private Sub TransformRectFromPageToMapUnits(ByRef pEnv As IEnvelope, ByRef pMapFrame As IMapFrame)
 
         Dim pDisplayTransformation As IDisplayTransformation
