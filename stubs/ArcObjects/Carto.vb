@@ -3,7 +3,6 @@
 ' layers over the stand-in's feature classes (selections, definition queries), an annotation
 ' layer of text elements, a page layout with one map frame and its reference grid, standalone
 ' tables, and the views and displays that tie page units, map units and the screen together.
-Imports System.Drawing
 Imports ESRI.ArcGIS.esriSystem
 Imports ESRI.ArcGIS.Geometry
 Imports ESRI.ArcGIS.Geodatabase

@@ -2,8 +2,6 @@
 ' Only the types and members that the add-in calls, doing their work for real: a screen display
 ' draws with GDI+ on the WinForms control of the stand-in ArcMap's map view, and rubber bands
 ' follow the mouse on it.
-Imports System.Drawing
-Imports System.Windows.Forms
 Imports ESRI.ArcGIS.Geometry
 Imports NtsGeometries = NetTopologySuite.Geometries
 

@@ -2,8 +2,6 @@
 ' application object with its document, its command bars and current tool, the sample map read
 ' from the SampleData folder beside this assembly through the stand-in's shapefile workspace, and
 ' the map view control on which the map is drawn and the current tool gets the mouse.
-Imports System.Drawing
-Imports System.Windows.Forms
 Imports ESRI.ArcGIS.esriSystem
 Imports ESRI.ArcGIS.Framework
 Imports ESRI.ArcGIS.ArcMapUI
