@@ -15,7 +15,7 @@ Public Class MainForm
     Private ReadOnly m_application As MxApplication
     Private ReadOnly m_extension As IExtension
     Private ReadOnly m_tocWindow As IDockableWindowDef
-    Private ReadOnly m_buttons As New Dictionary(Of ToolStripButton, Object)
+    Private ReadOnly m_buttons As New Dictionary(Of ToolStripButton, BaseCommand)
     Private ReadOnly m_timer As New Timer With {.Interval = 300}
 
     Public Sub New()
@@ -72,20 +72,11 @@ Public Class MainForm
     End Sub
 
     ''' <summary>A command as ArcMap creates it: New, OnCreate(application), then a button for it.</summary>
-    Private Sub AddButton(ByVal toolbar As ToolStrip, ByVal command As Object)
-        Dim caption As String
-        If TypeOf command Is BaseTool Then
-            Dim tool As BaseTool = DirectCast(command, BaseTool)
-            tool.OnCreate(m_application)
-            caption = tool.Caption
-        Else
-            Dim cmd As BaseCommand = DirectCast(command, BaseCommand)
-            cmd.OnCreate(m_application)
-            caption = cmd.Caption
-        End If
+    Private Sub AddButton(ByVal toolbar As ToolStrip, ByVal command As BaseCommand)
+        command.OnCreate(m_application)
         Dim item As CommandItem = m_application.AddCommand(command)
-        Dim button As New ToolStripButton(caption)
-        button.ToolTipText = If(TypeOf command Is BaseTool, DirectCast(command, BaseTool).Tooltip, DirectCast(command, BaseCommand).Tooltip)
+        Dim button As New ToolStripButton(command.Caption)
+        button.ToolTipText = command.Tooltip
         AddHandler button.Click, Sub() item.Execute()
         m_buttons.Add(button, command)
         toolbar.Items.Add(button)
@@ -94,9 +85,8 @@ Public Class MainForm
     ''' <summary>Each button follows its command's Enabled; the current tool shows pressed.</summary>
     Private Sub UpdateButtons(ByVal sender As Object, ByVal e As EventArgs)
         Dim current As CommandItem = TryCast(m_application.CurrentTool, CommandItem)
-        For Each pair As KeyValuePair(Of ToolStripButton, Object) In m_buttons
-            Dim tool As BaseTool = TryCast(pair.Value, BaseTool)
-            Dim enabled As Boolean = If(tool IsNot Nothing, tool.Enabled, DirectCast(pair.Value, BaseCommand).Enabled)
+        For Each pair As KeyValuePair(Of ToolStripButton, BaseCommand) In m_buttons
+            Dim enabled As Boolean = pair.Value.Enabled
             If pair.Key.Enabled <> enabled Then pair.Key.Enabled = enabled
             pair.Key.Checked = current IsNot Nothing AndAlso current.Command Is pair.Value
         Next

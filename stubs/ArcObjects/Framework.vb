@@ -71,11 +71,7 @@ Namespace ESRI.ArcGIS.Framework
             Me.Keys.Add(t.GUID.ToString("B"))
         End Sub
         Public Overridable Sub Execute() Implements ICommandItem.Execute
-            Dim tool As ESRI.ArcGIS.ADF.BaseClasses.BaseTool = TryCast(Command, ESRI.ArcGIS.ADF.BaseClasses.BaseTool)
-            If tool IsNot Nothing Then
-                Application.CurrentTool = Me
-                tool.OnClick()
-            End If
+            If TypeOf Command Is ESRI.ArcGIS.ADF.BaseClasses.BaseTool Then Application.CurrentTool = Me
             Dim cmd As ESRI.ArcGIS.ADF.BaseClasses.BaseCommand = TryCast(Command, ESRI.ArcGIS.ADF.BaseClasses.BaseCommand)
             If cmd IsNot Nothing Then cmd.OnClick()
         End Sub
