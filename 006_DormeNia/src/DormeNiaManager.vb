@@ -1,6 +1,3 @@
-Imports ESRI.ArcGIS.Framework
-Imports ESRI.ArcGIS.ArcMapUI
-
 ''' <summary>
 ''' The layouts of the running application's document, as the TOC Layout Facilitator lists them: one tree
 ''' node per layout (Name = the layout's key, Tag = its type), one layout active and one current.
@@ -14,17 +11,11 @@ Public Class DormeNiaManager
 	Private m_sCurrentKey As String
 
 	Public Sub New()
-		Dim pApp As IApplication
-		Dim pMxDoc As IMxDocument
 		m_pLayouts = New TreeView
-		pApp = New AppRef
-		pMxDoc = pApp.Document
 		' The document has its page layout only, so that layout is the active one.
-		If Not pMxDoc.PageLayout Is Nothing Then
-			m_pLayouts.Nodes.Add(PageLayoutKey, "Page Layout").Tag = "PageLayout"
-			m_sActiveKey = PageLayoutKey
-			m_sCurrentKey = PageLayoutKey
-		End If
+		m_pLayouts.Nodes.Add(PageLayoutKey, "Page Layout").Tag = "PageLayout"
+		m_sActiveKey = PageLayoutKey
+		m_sCurrentKey = PageLayoutKey
 	End Sub
 
 	Public ReadOnly Property TreeNodes() As TreeNodeCollection

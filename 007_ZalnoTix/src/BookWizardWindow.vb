@@ -4,15 +4,15 @@
 Public Class BookWizardWindow
     Inherits Form
 
-    Private m_application As ESRI.ArcGIS.Framework.IApplication
-
     Public Sub New()
         Text = "Book Wizard"
     End Sub
 
+    ''' <summary>
+    ''' Set by BookWizardCommand; the window has no job yet that reads it.
+    ''' </summary>
     Public WriteOnly Property ArcGISApplication() As ESRI.ArcGIS.Framework.IApplication
         Set(ByVal value As ESRI.ArcGIS.Framework.IApplication)
-            m_application = value
         End Set
     End Property
 End Class

@@ -60,8 +60,6 @@ End Namespace
 
 Namespace Global.FENDEVEXMapSeries
     Public Class FENDEVEXMapSeriesManager
-        Private m_pMapFrame As IMapFrame
-
         ''' <summary>No frame of the document carries a map series.</summary>
         Public Function IsMapSeriesFrame(ByVal pMapFrame As IMapFrame) As Boolean
             Return False
@@ -72,7 +70,6 @@ Namespace Global.FENDEVEXMapSeries
         End Function
 
         Public Sub SetMapFrame(ByVal pMapFrame As IMapFrame)
-            m_pMapFrame = pMapFrame
         End Sub
 
         Public ReadOnly Property IndexLayer() As IFeatureLayer

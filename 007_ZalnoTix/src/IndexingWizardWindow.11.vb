@@ -51,7 +51,6 @@ Partial Public Class IndexingWizardWindow
         tvwLayers.Nodes.Clear()
         cmbPolygonLayer.Items.Clear()
         cmbPolygonLayer.Items.Add("<None>")
-        m_pLayers = New Collection
         m_pPolygonLayers = New Collection
         For i = 0 To m_pFocusMap.LayerCount - 1
             AddLayer(m_pFocusMap.Layer(i), bAnnotation)
@@ -71,7 +70,6 @@ Partial Public Class IndexingWizardWindow
             bIsAnnotation = TypeOf pLayer Is IFDOGraphicsLayer Or TypeOf pLayer Is ICoverageAnnotationLayer2
             If bIsAnnotation = bAnnotation Then
                 tvwLayers.Nodes.Add(pLayer.Name, pLayer.Name, 12)
-                m_pLayers.Add(pFeatureLayer)
             End If
             If Not bIsAnnotation AndAlso Not pFeatureLayer.FeatureClass Is Nothing Then
                 If pFeatureLayer.FeatureClass.ShapeType = esriGeometryType.esriGeometryPolygon Then
@@ -222,7 +220,7 @@ Partial Public Class IndexingWizardWindow
 
     ''' <summary>
     ''' The gathered rows in a table whose fields are the output columns in the list's order after the OID, with no
-    ''' blank rows; its fields become m_pFinalFields, the fields of the output table.
+    ''' blank rows.
     ''' </summary>
     Private Function CleanIndexTempTable(ByVal pTable As ITable) As ITable
         Dim pCleanTable As ITable
@@ -257,7 +255,6 @@ Partial Public Class IndexingWizardWindow
         Loop
         pInsertCursor.Flush()
 
-        m_pFinalFields = pCleanTable.Fields
         Return pCleanTable
     End Function
 #End Region

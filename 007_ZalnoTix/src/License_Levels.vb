@@ -1,15 +1,13 @@
 ''' <summary>
-''' The licence tiers under the names this part compares them with: the same ordering as
-''' DrasaRa's FENDEVEXLicense (Viewer 0, Basic 1, Advanced 2).
+''' The licence tiers under the names this part compares them with: DrasaRa's FENDEVEXLicense tiers.
 ''' </summary>
 Public Enum ML_License_Level As Integer
-    NotLicensed = 0
-    LicensedToUse = 1
+    LicensedToUse = DrasaRa.FENDEVEXLicense.FENDEVEXBasic
 End Enum
 
 ''' <summary>
 ''' This part's own name for the Advanced tier (not ArcObjects' document-version enum).
 ''' </summary>
 Public Enum esriArcGISVersion As Integer
-    esriArcGISAdvanced = 2
+    esriArcGISAdvanced = DrasaRa.FENDEVEXLicense.FENDEVEXAdvanced
 End Enum

@@ -1,11 +1,6 @@
-' Stand-in for ArcObjects (ESRI.ArcGIS.ADF, ESRI.ArcGIS.ADF.CATIDs, ESRI.ArcGIS.ADF.BaseClasses): ArcMap's object library cannot be had here.
+' Stand-in for ArcObjects (ESRI.ArcGIS.ADF.CATIDs, ESRI.ArcGIS.ADF.BaseClasses): ArcMap's object library cannot be had here.
 ' Only the types and members that the add-in calls, doing their work for real: the base classes
 ' of ArcMap commands and tools, which the stand-in ArcMap creates, asks and clicks.
-Namespace ESRI.ArcGIS.ADF
-    Friend Class _placeholder
-    End Class
-End Namespace
-
 Namespace ESRI.ArcGIS.ADF.CATIDs
     Public Class MxCommands
         Public Shared Sub Register(ByVal regKey As String)
@@ -14,10 +9,7 @@ Namespace ESRI.ArcGIS.ADF.CATIDs
         End Sub
     End Class
     Public Class MxExtension
-        Public Shared Sub Register(ByVal regKey As String)
-        End Sub
-        Public Shared Sub Unregister(ByVal regKey As String)
-        End Sub
+        Inherits MxCommands
     End Class
 End Namespace
 
@@ -39,11 +31,6 @@ Namespace ESRI.ArcGIS.ADF.BaseClasses
         Public Overridable ReadOnly Property Tooltip As String
             Get
                 Return m_toolTip
-            End Get
-        End Property
-        Public Overridable ReadOnly Property Message As String
-            Get
-                Return m_message
             End Get
         End Property
         Public MustOverride Sub OnCreate(ByVal hook As Object)

@@ -11,20 +11,11 @@ Imports NtsGeometries = NetTopologySuite.Geometries
 
 Namespace ESRI.ArcGIS.Carto
     Public Enum esriViewDrawPhase
-        esriViewNone = 0
-        esriViewBackground = 1
-        esriViewGeography = 2
-        esriViewGeoSelection = 4
-        esriViewGraphics = 8
-        esriViewGraphicSelection = 16
         esriViewForeground = 32
     End Enum
     Public Enum esriSelectionResultEnum
         esriSelectionResultNew = 0
-        esriSelectionResultAdd = 1
-        esriSelectionResultSubtract = 2
         esriSelectionResultAnd = 3
-        esriSelectionResultXOR = 4
     End Enum
     Public Interface ILayer
         Property Name As String
@@ -175,32 +166,6 @@ Namespace ESRI.ArcGIS.Carto
         End Function
     End Module
 
-    ''' <summary>A cursor over rows already found; it serves as ICursor and as IFeatureCursor.</summary>
-    Friend Class RowListCursor
-        Implements ICursor, IFeatureCursor
-        Private ReadOnly m_rows As List(Of IRow)
-        Private m_next As Integer
-        Friend Sub New(ByVal rows As List(Of IRow))
-            m_rows = rows
-        End Sub
-        Public Function NextRow() As IRow Implements ICursor.NextRow
-            If m_next >= m_rows.Count Then Return Nothing
-            m_next += 1
-            Return m_rows(m_next - 1)
-        End Function
-        Public Function NextFeature() As IFeature Implements IFeatureCursor.NextFeature
-            Return TryCast(NextRow(), IFeature)
-        End Function
-        Public Function InsertRow(ByVal buffer As IRowBuffer) As Object Implements ICursor.InsertRow
-            Throw New NotSupportedException("This cursor does not insert.")
-        End Function
-        Public Function InsertFeature(ByVal buffer As IFeatureBuffer) As Object Implements IFeatureCursor.InsertFeature
-            Throw New NotSupportedException("This cursor does not insert.")
-        End Function
-        Public Sub Flush() Implements ICursor.Flush, IFeatureCursor.Flush
-        End Sub
-    End Class
-
     ''' <summary>A set of row ids of one table.</summary>
     Friend Class LayerSelectionSet
         Implements ISelectionSet
@@ -217,7 +182,7 @@ Namespace ESRI.ArcGIS.Carto
         End Property
         Public Sub Search(ByVal QueryFilter As IQueryFilter, ByVal Recycling As Boolean, ByRef Cursor As ICursor) Implements ISelectionSet.Search
             Dim wanted As New HashSet(Of Integer)(IDs)
-            Cursor = New RowListCursor(Rows.Search(Table, QueryFilter).Where(Function(r) wanted.Contains(r.OID)).ToList())
+            Cursor = New RowCursor(Rows.Search(Table, QueryFilter).Where(Function(r) wanted.Contains(r.OID)).ToList())
         End Sub
     End Class
 #End Region
@@ -278,7 +243,7 @@ Namespace ESRI.ArcGIS.Carto
         ''' <summary>The features that meet the filter and the definition query.</summary>
         Public Function Search(ByVal QueryFilter As IQueryFilter, ByVal Recycling As Boolean) As IFeatureCursor Implements IFeatureLayer.Search
             If String.IsNullOrEmpty(m_definition) Then Return m_featureClass.Search(QueryFilter, Recycling)
-            Return New RowListCursor(InDefinition(Rows.Search(m_featureClass, QueryFilter)))
+            Return New RowCursor(InDefinition(Rows.Search(m_featureClass, QueryFilter)))
         End Function
         Private Function InDefinition(ByVal found As List(Of IRow)) As List(Of IRow)
             If String.IsNullOrEmpty(m_definition) Then Return found
@@ -308,10 +273,7 @@ Namespace ESRI.ArcGIS.Carto
             Loop
             Dim result As IEnumerable(Of Integer)
             Select Case Method
-                Case esriSelectionResultEnum.esriSelectionResultAdd : result = current.Union(hits)
-                Case esriSelectionResultEnum.esriSelectionResultSubtract : result = current.Except(hits)
                 Case esriSelectionResultEnum.esriSelectionResultAnd : result = current.Intersect(hits)
-                Case esriSelectionResultEnum.esriSelectionResultXOR : result = current.Except(hits).Union(hits.Except(current))
                 Case Else : result = hits
             End Select
             m_selection = New LayerSelectionSet(m_featureClass, result)
@@ -369,7 +331,7 @@ Namespace ESRI.ArcGIS.Carto
             Return Table.CreateRowBuffer()
         End Function
         Private Function SearchTable(ByVal QueryFilter As IQueryFilter, ByVal Recycling As Boolean) As ICursor Implements ITable.Search
-            Return New RowListCursor(InDefinition(Rows.Search(m_featureClass, QueryFilter)))
+            Return New RowCursor(InDefinition(Rows.Search(m_featureClass, QueryFilter)))
         End Function
         Public Function GetRow(ByVal OID As Integer) As IRow Implements ITable.GetRow
             Return Table.GetRow(OID)
@@ -468,24 +430,6 @@ Namespace ESRI.ArcGIS.Carto
         End Sub
     End Class
 
-    ''' <summary>Elements handed out one by one.</summary>
-    Friend Class ElementEnumerator
-        Implements IEnumElement
-        Private ReadOnly m_elements As List(Of IElement)
-        Private m_next As Integer
-        Friend Sub New(ByVal elements As IEnumerable(Of IElement))
-            m_elements = elements.ToList()
-        End Sub
-        Public Sub Reset() Implements IEnumElement.Reset
-            m_next = 0
-        End Sub
-        Public Function [Next]() As IElement Implements IEnumElement.Next
-            If m_next >= m_elements.Count Then Return Nothing
-            m_next += 1
-            Return m_elements(m_next - 1)
-        End Function
-    End Class
-
     Friend Module Envelopes
         Friend Function Make(ByVal xmin As Double, ByVal ymin As Double, ByVal xmax As Double, ByVal ymax As Double, Optional ByVal sr As ISpatialReference = Nothing) As IEnvelope
             Dim e As IEnvelope = New EnvelopeClass
@@ -511,7 +455,7 @@ Namespace ESRI.ArcGIS.Carto
         Friend Const TextField As String = "TEXTSTRING"
 
         Public Function LocateElementsByEnvelope(ByVal Envelope As IEnvelope) As IEnumElement Implements IGraphicsContainer.LocateElementsByEnvelope
-            Return New ElementEnumerator(Elements().Where(Function(el) Intersects(el.Geometry, Envelope)))
+            Return New RowCursor(Elements().Where(Function(el) Intersects(el.Geometry, Envelope)))
         End Function
         Private Function Elements() As List(Of IElement)
             Dim list As New List(Of IElement)
@@ -705,7 +649,7 @@ Namespace ESRI.ArcGIS.Carto
         End Sub
 
         Public Function LocateElementsByEnvelope(ByVal Envelope As IEnvelope) As IEnumElement Implements IGraphicsContainer.LocateElementsByEnvelope
-            Return New ElementEnumerator(Elements.Where(Function(el) Intersects(el.Geometry, Envelope)))
+            Return New RowCursor(Elements.Where(Function(el) Intersects(el.Geometry, Envelope)))
         End Function
         Public ReadOnly Property ElementSelectionCount As Integer Implements IGraphicsContainerSelect.ElementSelectionCount
             Get
@@ -945,7 +889,7 @@ Namespace ESRI.ArcGIS.Carto
             CType(Frame.Map, IActiveView).Refresh()
         End Sub
         Public Function LocateElementsByEnvelope(ByVal Envelope As IEnvelope) As IEnumElement Implements IGraphicsContainer.LocateElementsByEnvelope
-            Return New ElementEnumerator(New IElement() {Frame}.Where(Function(el) Intersects(el.Geometry, Envelope)))
+            Return New RowCursor(New IElement() {Frame}.Where(Function(el) Intersects(el.Geometry, Envelope)))
         End Function
     End Class
 

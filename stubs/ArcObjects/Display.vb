@@ -7,34 +7,16 @@ Imports NtsGeometries = NetTopologySuite.Geometries
 
 Namespace ESRI.ArcGIS.Display
     Public Enum esriScreenCache
-        esriAllScreenCaches = -2
         esriNoScreenCache = -1
-        esriScreenRecording = -3
     End Enum
     Public Enum esriDisplayTransformationEnum
         esriTransformPosition = 1
-        esriTransformSize = 2
-        esriTransformToMap = 4
         esriTransformToDevice = 8
         esriTransformFromDevice = 4 ' NOT real ArcObjects: the add-in names ToMap so
     End Enum
     Public Enum esriSimpleFillStyle
         esriSFSSolid = 0
-        esriSFSNull = 1
         esriSFSHollow = 1
-    End Enum
-    Public Enum esriSimpleLineStyle
-        esriSLSSolid = 0
-        esriSLSDash = 1
-        esriSLSDot = 2
-        esriSLSNull = 5
-    End Enum
-    Public Enum esriSimpleMarkerStyle
-        esriSMSCircle = 0
-        esriSMSSquare = 1
-        esriSMSCross = 2
-        esriSMSX = 3
-        esriSMSDiamond = 4
     End Enum
     Public Structure tagRECT
         Public left As Integer
@@ -89,9 +71,6 @@ Namespace ESRI.ArcGIS.Display
             End Set
         End Property
     End Class
-    Public Class RgbColorClass
-        Inherits RgbColor
-    End Class
 
     Public Interface ISymbol
     End Interface
@@ -102,7 +81,6 @@ Namespace ESRI.ArcGIS.Display
     End Interface
     Public Interface ISimpleLineSymbol
         Inherits ILineSymbol
-        Property Style As esriSimpleLineStyle
     End Interface
     Public Interface IFillSymbol
         Inherits ISymbol
@@ -120,16 +98,11 @@ Namespace ESRI.ArcGIS.Display
     End Interface
     Public Interface ISimpleMarkerSymbol
         Inherits IMarkerSymbol
-        Property Style As esriSimpleMarkerStyle
     End Interface
     Public Class SimpleLineSymbol
         Implements ISimpleLineSymbol
         Public Property Color As IColor = New RgbColor Implements ILineSymbol.Color
         Public Property Width As Double = 1 Implements ILineSymbol.Width
-        Public Property Style As esriSimpleLineStyle Implements ISimpleLineSymbol.Style
-    End Class
-    Public Class SimpleLineSymbolClass
-        Inherits SimpleLineSymbol
     End Class
     Public Class SimpleFillSymbol
         Implements ISimpleFillSymbol
@@ -137,17 +110,10 @@ Namespace ESRI.ArcGIS.Display
         Public Property Outline As ILineSymbol = New SimpleLineSymbol Implements IFillSymbol.Outline
         Public Property Style As esriSimpleFillStyle Implements ISimpleFillSymbol.Style
     End Class
-    Public Class SimpleFillSymbolClass
-        Inherits SimpleFillSymbol
-    End Class
     Public Class SimpleMarkerSymbol
         Implements ISimpleMarkerSymbol
         Public Property Color As IColor = New RgbColor Implements IMarkerSymbol.Color
         Public Property Size As Double = 8 Implements IMarkerSymbol.Size
-        Public Property Style As esriSimpleMarkerStyle Implements ISimpleMarkerSymbol.Style
-    End Class
-    Public Class SimpleMarkerSymbolClass
-        Inherits SimpleMarkerSymbol
     End Class
 
     Public Interface IDisplayTransformation
@@ -225,7 +191,7 @@ Namespace ESRI.ArcGIS.Display
                 deviceRect.left = CInt(Math.Round(a.X)) : deviceRect.top = CInt(Math.Round(a.Y))
                 deviceRect.right = CInt(Math.Round(b.X)) : deviceRect.bottom = CInt(Math.Round(b.Y))
                 Bounds.PutCoords(a.X, a.Y, b.X, b.Y)
-            ElseIf (Flags And esriDisplayTransformationEnum.esriTransformToMap) <> 0 Then
+            ElseIf (Flags And esriDisplayTransformationEnum.esriTransformFromDevice) <> 0 Then
                 Dim l, t, r, b As Double
                 If deviceRect.right <> deviceRect.left OrElse deviceRect.bottom <> deviceRect.top Then
                     l = deviceRect.left : t = deviceRect.top : r = deviceRect.right : b = deviceRect.bottom
@@ -302,14 +268,7 @@ Namespace ESRI.ArcGIS.Display
         End Function
         Private Function MakePen(ByVal line As ILineSymbol) As Pen
             If line Is Nothing Then Return Nothing
-            Dim simple As ISimpleLineSymbol = TryCast(line, ISimpleLineSymbol)
-            If simple IsNot Nothing AndAlso simple.Style = esriSimpleLineStyle.esriSLSNull Then Return Nothing
-            Dim p As New Pen(ToColor(line.Color, Color.Black), CSng(Math.Max(line.Width * 96 / 72, 1)))
-            If simple IsNot Nothing Then
-                If simple.Style = esriSimpleLineStyle.esriSLSDash Then p.DashStyle = Drawing2D.DashStyle.Dash
-                If simple.Style = esriSimpleLineStyle.esriSLSDot Then p.DashStyle = Drawing2D.DashStyle.Dot
-            End If
-            Return p
+            Return New Pen(ToColor(line.Color, Color.Black), CSng(Math.Max(line.Width * 96 / 72, 1)))
         End Function
 
         Friend Function ToNtsGeometry(ByVal geometry As IGeometry) As NtsGeometries.Geometry
@@ -367,22 +326,8 @@ Namespace ESRI.ArcGIS.Display
             Dim c As Color = If(marker IsNot Nothing, ToColor(marker.Color, Color.Black), Color.Black)
             If marker Is Nothing AndAlso TypeOf symbol Is ILineSymbol Then c = ToColor(DirectCast(symbol, ILineSymbol).Color, Color.Black)
             Dim size As Single = CSng(If(marker IsNot Nothing, marker.Size, 8) * 96 / 72)
-            Dim style As esriSimpleMarkerStyle = esriSimpleMarkerStyle.esriSMSCircle
-            If TypeOf marker Is ISimpleMarkerSymbol Then style = DirectCast(marker, ISimpleMarkerSymbol).Style
-            Dim r As New RectangleF(at.X - size / 2, at.Y - size / 2, size, size)
-            Using b As New SolidBrush(c), p As New Pen(c, 2)
-                Select Case style
-                    Case esriSimpleMarkerStyle.esriSMSSquare
-                        g.FillRectangle(b, r)
-                    Case esriSimpleMarkerStyle.esriSMSCross
-                        g.DrawLine(p, r.Left, at.Y, r.Right, at.Y) : g.DrawLine(p, at.X, r.Top, at.X, r.Bottom)
-                    Case esriSimpleMarkerStyle.esriSMSX
-                        g.DrawLine(p, r.Left, r.Top, r.Right, r.Bottom) : g.DrawLine(p, r.Left, r.Bottom, r.Right, r.Top)
-                    Case esriSimpleMarkerStyle.esriSMSDiamond
-                        g.FillPolygon(b, {New PointF(at.X, r.Top), New PointF(r.Right, at.Y), New PointF(at.X, r.Bottom), New PointF(r.Left, at.Y)})
-                    Case Else
-                        g.FillEllipse(b, r)
-                End Select
+            Using b As New SolidBrush(c)
+                g.FillEllipse(b, New RectangleF(at.X - size / 2, at.Y - size / 2, size, size))
             End Using
         End Sub
 
@@ -401,16 +346,18 @@ Namespace ESRI.ArcGIS.Display
 
     ''' <summary>
     ''' Follows the mouse on the screen display's control from where it is now until a
-    ''' button is released, drawing the band, and gives the two device points back.
+    ''' button is released, drawing the band, and gives the two points back in map units.
     ''' </summary>
     Friend Module RubberTracker
         ''' <summary>True while a band is being tracked: the map view then keeps the mouse events.</summary>
         Friend Tracking As Boolean
-        Friend Function Track(ByVal display As ScreenDisplay, ByVal asLine As Boolean, ByRef startAt As System.Drawing.Point, ByRef endAt As System.Drawing.Point) As Boolean
+        Friend Function Track(ByVal screen As IScreenDisplay, ByVal asLine As Boolean, ByRef x1 As Double, ByRef y1 As Double, ByRef x2 As Double, ByRef y2 As Double) As Boolean
+            Dim display As ScreenDisplay = TryCast(screen, ScreenDisplay)
+            If display Is Nothing Then Return False
             Dim ctl As Control = display.Control
             If ctl Is Nothing OrElse Not ctl.IsHandleCreated Then Return False
-            startAt = ctl.PointToClient(Cursor.Position)
-            endAt = startAt
+            Dim startAt As System.Drawing.Point = ctl.PointToClient(Cursor.Position)
+            Dim endAt As System.Drawing.Point = startAt
             Tracking = True
             Try
                 Dim last As System.Drawing.Point = startAt
@@ -434,6 +381,8 @@ Namespace ESRI.ArcGIS.Display
                 Tracking = False
             End Try
             ctl.Refresh()
+            display.Transformation.FromDevice(startAt.X, startAt.Y, x1, y1)
+            display.Transformation.FromDevice(endAt.X, endAt.Y, x2, y2)
             Return True
         End Function
     End Module
@@ -442,12 +391,8 @@ Namespace ESRI.ArcGIS.Display
     Public Class RubberEnvelope
         Implements IRubberBand
         Public Function TrackNew(ByVal ScreenDisplay As IScreenDisplay, ByVal symbol As ISymbol) As IGeometry Implements IRubberBand.TrackNew
-            Dim display As ScreenDisplay = TryCast(ScreenDisplay, ScreenDisplay)
-            Dim a, b As System.Drawing.Point
-            If display Is Nothing OrElse Not RubberTracker.Track(display, False, a, b) Then Return Nothing
             Dim x1, y1, x2, y2 As Double
-            display.Transformation.FromDevice(a.X, a.Y, x1, y1)
-            display.Transformation.FromDevice(b.X, b.Y, x2, y2)
+            If Not RubberTracker.Track(ScreenDisplay, False, x1, y1, x2, y2) Then Return Nothing
             Dim env As IEnvelope = New EnvelopeClass
             env.PutCoords(Math.Min(x1, x2), Math.Min(y1, y2), Math.Max(x1, x2), Math.Max(y1, y2))
             Return env
@@ -461,12 +406,8 @@ Namespace ESRI.ArcGIS.Display
     Public Class RubberLine
         Implements IRubberBand
         Public Function TrackNew(ByVal ScreenDisplay As IScreenDisplay, ByVal symbol As ISymbol) As IGeometry Implements IRubberBand.TrackNew
-            Dim display As ScreenDisplay = TryCast(ScreenDisplay, ScreenDisplay)
-            Dim a, b As System.Drawing.Point
-            If display Is Nothing OrElse Not RubberTracker.Track(display, True, a, b) Then Return Nothing
             Dim x1, y1, x2, y2 As Double
-            display.Transformation.FromDevice(a.X, a.Y, x1, y1)
-            display.Transformation.FromDevice(b.X, b.Y, x2, y2)
+            If Not RubberTracker.Track(ScreenDisplay, True, x1, y1, x2, y2) Then Return Nothing
             Dim line As NtsGeometries.LineString = New NtsGeometries.GeometryFactory().CreateLineString({New NtsGeometries.Coordinate(x1, y1), New NtsGeometries.Coordinate(x2, y2)})
             Return NtsBridge.FromNts(line)
         End Function

@@ -1,4 +1,4 @@
-' Stand-in for ArcObjects (ESRI.ArcGIS.Framework, ESRI.ArcGIS.ArcMapUI, ESRI.ArcGIS.SystemUI, ESRI.ArcGIS.ArcCatalogUI, stdole): ArcMap's object library cannot be had here.
+' Stand-in for ArcObjects (ESRI.ArcGIS.Framework, ESRI.ArcGIS.ArcMapUI): ArcMap's object library cannot be had here.
 ' Only the types and members that the add-in calls, doing their work for real: commands found by
 ' UID or ProgID among the application's command bars, the mouse cursor, and the table window.
 Namespace ESRI.ArcGIS.Framework
@@ -7,7 +7,6 @@ Namespace ESRI.ArcGIS.Framework
     End Interface
     Public Interface ICommandBar
         Function Add(ByVal ID As ESRI.ArcGIS.esriSystem.UID, Optional ByRef index As Object = Nothing) As ICommandItem
-        ReadOnly Property Count As Integer
     End Interface
     Public Interface ICommandBars
         Function Find(ByVal identifier As Object, Optional ByVal noRecurse As Boolean = False, Optional ByVal noCreate As Boolean = False) As ICommandItem
@@ -91,7 +90,7 @@ Namespace ESRI.ArcGIS.Framework
             Items.Insert(position, CStr(ID.Value))
             Return New CommandItem(Application, Nothing, CStr(ID.Value))
         End Function
-        Public ReadOnly Property Count As Integer Implements ICommandBar.Count
+        Public ReadOnly Property Count As Integer
             Get
                 Return Items.Count
             End Get
@@ -230,21 +229,6 @@ Namespace ESRI.ArcGIS.ArcMapUI
             cursor.Flush()
             Return output
         End Function
-    End Class
-End Namespace
-
-Namespace ESRI.ArcGIS.SystemUI
-    Friend Class _placeholder
-    End Class
-End Namespace
-
-Namespace ESRI.ArcGIS.ArcCatalogUI
-    Friend Class _placeholder
-    End Class
-End Namespace
-
-Namespace stdole
-    Friend Class _placeholder
     End Class
 End Namespace
 

@@ -10,7 +10,6 @@ Imports ESRI.ArcGIS.Geometry
 
 Namespace ESRI.ArcGIS.Geodatabase
     Public Enum esriSpatialRelEnum
-        esriSpatialRelUndefined = 0
         esriSpatialRelIntersects = 1
     End Enum
     Public Enum esriFieldType
@@ -57,7 +56,6 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Interface IFieldsEdit
         WriteOnly Property FieldCount As Integer
         WriteOnly Property Field(ByVal Index As Integer) As IField
-        Sub AddField(ByVal Field As IField)
     End Interface
 
     ''' <summary>A field: name, type, length and, for the shape field, its geometry definition.</summary>
@@ -95,7 +93,7 @@ Namespace ESRI.ArcGIS.Geodatabase
             End Set
         End Property
 
-        Public Sub AddField(ByVal Field As IField) Implements IFieldsEdit.AddField
+        Public Sub AddField(ByVal Field As IField)
             Items.Add(Field)
         End Sub
 
@@ -123,11 +121,8 @@ Namespace ESRI.ArcGIS.Geodatabase
         ReadOnly Property OID As Integer
         ReadOnly Property HasOID As Boolean
     End Interface
-    Public Interface IObject
-        Inherits IRow
-    End Interface
     Public Interface IFeature
-        Inherits IObject
+        Inherits IRow
         Property Shape As IGeometry
         ReadOnly Property ShapeCopy As IGeometry
     End Interface
@@ -234,7 +229,6 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Interface IFeatureWorkspace
         Function CreateTable(ByVal Name As String, ByVal Fields As IFields, ByVal CLSID As ESRI.ArcGIS.esriSystem.UID, ByVal EXTCLSID As ESRI.ArcGIS.esriSystem.UID, ByVal ConfigKeyword As String) As ITable
         Function CreateFeatureClass(ByVal Name As String, ByVal Fields As IFields, ByVal CLSID As ESRI.ArcGIS.esriSystem.UID, ByVal EXTCLSID As ESRI.ArcGIS.esriSystem.UID, ByVal FeatureType As esriFeatureType, ByVal ShapeFieldName As String, ByVal ConfigKeyword As String) As IFeatureClass
-        Function OpenTable(ByVal Name As String) As ITable
         Function OpenFeatureClass(ByVal Name As String) As IFeatureClass
         Function OpenFeatureDataset(ByVal Name As String) As IFeatureDataset
     End Interface
@@ -453,17 +447,21 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Function
     End Class
 
-    ''' <summary>A search cursor over a list of rows, or an insert cursor on a table (buffered: rows land at Flush).</summary>
+    ''' <summary>
+    ''' A search cursor over a list of rows, features, datasets or elements (handing them out as
+    ''' ICursor, IFeatureCursor, IEnumDataset, IEnumElement), or an insert cursor on a table
+    ''' (buffered: rows land at Flush).
+    ''' </summary>
     Friend Class RowCursor
-        Implements ICursor, IFeatureCursor
-        Private ReadOnly m_Rows As List(Of IRow)
+        Implements ICursor, IFeatureCursor, IEnumDataset, ESRI.ArcGIS.Carto.IEnumElement
+        Private ReadOnly m_Rows As List(Of Object)
         Private m_Pos As Integer
         Private ReadOnly m_Target As Table
         Private ReadOnly m_Buffered As Boolean
         Private ReadOnly m_Pending As New List(Of Row)
 
-        Friend Sub New(ByVal rows As IEnumerable(Of IRow))
-            m_Rows = rows.ToList()
+        Friend Sub New(ByVal rows As IEnumerable)
+            m_Rows = rows.Cast(Of Object)().ToList()
         End Sub
 
         Friend Sub New(ByVal target As Table, ByVal buffered As Boolean)
@@ -472,10 +470,26 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Sub
 
         Public Function NextRow() As IRow Implements ICursor.NextRow
+            Return CType(NextItem(), IRow)
+        End Function
+
+        Private Function NextItem() As Object
             If m_Rows Is Nothing OrElse m_Pos >= m_Rows.Count Then Return Nothing
             m_Pos += 1
             Return m_Rows(m_Pos - 1)
         End Function
+
+        Public Function NextDataset() As IDataset Implements IEnumDataset.Next
+            Return CType(NextItem(), IDataset)
+        End Function
+
+        Public Function NextElement() As ESRI.ArcGIS.Carto.IElement Implements ESRI.ArcGIS.Carto.IEnumElement.Next
+            Return CType(NextItem(), ESRI.ArcGIS.Carto.IElement)
+        End Function
+
+        Public Sub Reset() Implements ESRI.ArcGIS.Carto.IEnumElement.Reset
+            m_Pos = 0
+        End Sub
 
         Public Function NextFeature() As IFeature Implements IFeatureCursor.NextFeature
             Return CType(NextRow(), IFeature)
@@ -840,19 +854,6 @@ Namespace ESRI.ArcGIS.Geodatabase
             Return fc
         End Function
 
-        Public Function OpenTable(ByVal Name As String) As ITable Implements IFeatureWorkspace.OpenTable
-            Name = BaseName(Name)
-            Dim t As Table = Nothing
-            If m_Tables.TryGetValue(Name, t) AndAlso (t.FilePath Is Nothing OrElse File.Exists(t.FilePath)) Then Return t
-            If IsFolder AndAlso File.Exists(FilePathOf(Name, ".shp")) Then Return CType(OpenFeatureClass(Name), ITable)
-            If IsFolder AndAlso File.Exists(FilePathOf(Name, ".dbf")) Then
-                t = ShapefileStore.ReadDbf(FilePathOf(Name, ".dbf"), Me)
-                Keep(t)
-                Return t
-            End If
-            Throw New COMException("Table " & Name & " not found in " & PathName & ".")
-        End Function
-
         Public Function OpenFeatureClass(ByVal Name As String) As IFeatureClass Implements IFeatureWorkspace.OpenFeatureClass
             Name = BaseName(Name)
             Dim t As Table = Nothing
@@ -875,7 +876,7 @@ Namespace ESRI.ArcGIS.Geodatabase
                 Else
                     list.AddRange(m_Order.OfType(Of FeatureClass)())
                 End If
-                Return New EnumDataset(list)
+                Return New RowCursor(list)
             End Get
         End Property
 
@@ -937,19 +938,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Sub
     End Class
 
-    Friend Class EnumDataset
-        Implements IEnumDataset
-        Private ReadOnly m_List As List(Of IDataset)
-        Private m_Pos As Integer
-        Friend Sub New(ByVal list As List(Of IDataset))
-            m_List = list
-        End Sub
-        Public Function [Next]() As IDataset Implements IEnumDataset.Next
-            If m_Pos >= m_List.Count Then Return Nothing
-            m_Pos += 1
-            Return m_List(m_Pos - 1)
-        End Function
-    End Class
 
     ' ---------------------------------------------------------------------------------------------------------------
     ' Shapefiles and dBASE tables on disk
@@ -1117,24 +1105,6 @@ Namespace ESRI.ArcGIS.Geodatabase
             End Using
         End Function
 
-        Friend Function ReadDbf(ByVal path As String, ByVal ws As Workspace) As Table
-            Using reader As New Dbf.DbfReader(path, Nothing)
-                Dim t As New Table(IO.Path.GetFileNameWithoutExtension(path), FieldsOf(reader.Fields, "OID", Nothing), ws, 0)
-                t.FilePath = path
-                Dim deleted As Boolean
-                While reader.Read(deleted)
-                    If deleted Then Continue While
-                    Dim r As New Row(t)
-                    ReadValues(t, r, reader.Fields)
-                    r.m_OID = t.NextOID
-                    t.NextOID += 1
-                    t.RowList.Add(r)
-                    t.ByOID(r.m_OID) = r
-                End While
-                Return t
-            End Using
-        End Function
-
         Friend Sub DeleteFiles(ByVal path As String)
             Dim stem As String = IO.Path.Combine(IO.Path.GetDirectoryName(path), IO.Path.GetFileNameWithoutExtension(path))
             Dim exts As String() = If(String.Equals(IO.Path.GetExtension(path), ".dbf", StringComparison.OrdinalIgnoreCase),
@@ -1286,33 +1256,21 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Sub
 
         Private Function ParseOr() As Func(Of IRowBuffer, Boolean?)
-            Dim left As Func(Of IRowBuffer, Boolean?) = ParseAnd()
-            While IsWord("OR")
-                m_Pos += 1
-                Dim a As Func(Of IRowBuffer, Boolean?) = left, b As Func(Of IRowBuffer, Boolean?) = ParseAnd()
-                left = Function(r)
-                           Dim x As Boolean? = a(r)
-                           If x = True Then Return True
-                           Dim y As Boolean? = b(r)
-                           If y = True Then Return True
-                           If x.HasValue AndAlso y.HasValue Then Return False
-                           Return Nothing
-                       End Function
-            End While
-            Return left
+            Return ParseJoined("OR", True, Function() ParseJoined("AND", False, AddressOf ParseNot))
         End Function
 
-        Private Function ParseAnd() As Func(Of IRowBuffer, Boolean?)
-            Dim left As Func(Of IRowBuffer, Boolean?) = ParseNot()
-            While IsWord("AND")
+        ''' <summary>Operands joined by OR (decisive True) or AND (decisive False), in three-valued logic.</summary>
+        Private Function ParseJoined(ByVal word As String, ByVal decisive As Boolean, ByVal operand As Func(Of Func(Of IRowBuffer, Boolean?))) As Func(Of IRowBuffer, Boolean?)
+            Dim left As Func(Of IRowBuffer, Boolean?) = operand()
+            While IsWord(word)
                 m_Pos += 1
-                Dim a As Func(Of IRowBuffer, Boolean?) = left, b As Func(Of IRowBuffer, Boolean?) = ParseNot()
+                Dim a As Func(Of IRowBuffer, Boolean?) = left, b As Func(Of IRowBuffer, Boolean?) = operand()
                 left = Function(r)
                            Dim x As Boolean? = a(r)
-                           If x = False Then Return False
+                           If x = decisive Then Return decisive
                            Dim y As Boolean? = b(r)
-                           If y = False Then Return False
-                           If x.HasValue AndAlso y.HasValue Then Return True
+                           If y = decisive Then Return decisive
+                           If x.HasValue AndAlso y.HasValue Then Return Not decisive
                            Return Nothing
                        End Function
             End While
@@ -1489,10 +1447,7 @@ End Namespace
 
 Namespace ESRI.ArcGIS.GeoDatabaseUI
     Public Enum esriTableSelectionActions
-        esriNoAction = 0
-        esriSelectCurrentRow = 1
         esriSelectFeatures = 2
-        esriDrawFeatures = 3
     End Enum
 End Namespace
 
@@ -1520,10 +1475,7 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
 
     ''' <summary>Opens a personal geodatabase (.mdb) as an in-memory workspace kept for the path.</summary>
     Public Class AccessWorkspaceFactory
-        Implements ESRI.ArcGIS.Geodatabase.IWorkspaceFactory
-        Public Function OpenFromFile(ByVal fileName As String, ByVal hWnd As Integer) As ESRI.ArcGIS.Geodatabase.IWorkspace Implements ESRI.ArcGIS.Geodatabase.IWorkspaceFactory.OpenFromFile
-            Return ESRI.ArcGIS.Geodatabase.Workspace.Open(fileName, False)
-        End Function
+        Inherits FileGDBWorkspaceFactory
     End Class
 
     ''' <summary>Gives the scratch workspace: one in-memory geodatabase (named scratch.gdb in the temporary folder) for the session.</summary>

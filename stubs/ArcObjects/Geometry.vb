@@ -24,7 +24,6 @@ Namespace ESRI.ArcGIS.Geometry
         esriNoExtension = 0
     End Enum
     Public Interface ISpatialReference
-        ReadOnly Property Name As String
     End Interface
     Public Interface ILinearUnit
         ReadOnly Property MetersPerUnit As Double
@@ -69,27 +68,22 @@ Namespace ESRI.ArcGIS.Geometry
         Inherits IGeometry
         Property FromPoint As IPoint
         Property ToPoint As IPoint
-        ReadOnly Property Length As Double
         Sub QueryPoint(ByVal extension As esriSegmentExtension, ByVal DistanceAlongCurve As Double, ByVal asRatio As Boolean, ByVal outPoint As IPoint)
         Sub QueryPointAndDistance(ByVal extension As esriSegmentExtension, ByVal inPoint As IPoint, ByVal asRatio As Boolean, ByVal outPoint As IPoint, ByRef DistanceAlongCurve As Double, ByRef distanceFromCurve As Double, ByRef bRightSide As Boolean)
         Sub GetSubcurve(ByVal fromDistance As Double, ByVal toDistance As Double, ByVal asRatio As Boolean, ByRef outSubcurve As ICurve)
         Sub ReverseOrientation()
     End Interface
-    Public Interface IPolycurve
+    Public Interface IPolyline
         Inherits ICurve
     End Interface
-    Public Interface IPolyline
-        Inherits IPolycurve
-    End Interface
     Public Interface IPolygon
-        Inherits IPolycurve
+        Inherits ICurve
     End Interface
     Public Interface ISegment
         Inherits ICurve
     End Interface
     Public Interface IArea
         ReadOnly Property Centroid As IPoint
-        ReadOnly Property Area As Double
     End Interface
     Public Interface IPointCollection
         ReadOnly Property PointCount As Integer
@@ -103,7 +97,6 @@ Namespace ESRI.ArcGIS.Geometry
     Public Interface IGeometryCollection
         ReadOnly Property GeometryCount As Integer
         ReadOnly Property Geometry(ByVal Index As Integer) As IGeometry
-        Sub AddGeometry(ByVal inGeometry As IGeometry, Optional ByRef before As Object = Nothing, Optional ByRef after As Object = Nothing)
     End Interface
     Public Interface ITopologicalOperator
         Function Intersect(ByVal other As IGeometry, ByVal resultDimension As esriGeometryDimension) As IGeometry
@@ -461,12 +454,6 @@ Namespace ESRI.ArcGIS.Geometry
             End Get
         End Property
 
-        Public ReadOnly Property Area As Double Implements IArea.Area
-            Get
-                Return If(IsEmpty, 0, Width * Height)
-            End Get
-        End Property
-
         ''' <summary>An envelope stays axis-aligned: it becomes the bounds of its turned corners.</summary>
         Friend Overrides Sub ApplyToCoords(ByVal f As Action(Of NTS.Coordinate))
             If IsEmpty Then Return
@@ -583,7 +570,7 @@ Namespace ESRI.ArcGIS.Geometry
             End Set
         End Property
 
-        Public ReadOnly Property Length As Double Implements ICurve.Length
+        Public ReadOnly Property Length As Double
             Get
                 Dim total As Double = 0
                 For Each part As List(Of NTS.Coordinate) In Parts
@@ -791,12 +778,6 @@ Namespace ESRI.ArcGIS.Geometry
             End Get
         End Property
 
-        Public ReadOnly Property Area As Double Implements IArea.Area
-            Get
-                Return ToNtsGeometry().Area
-            End Get
-        End Property
-
         Public Overrides ReadOnly Property Dimension As esriGeometryDimension
             Get
                 Return esriGeometryDimension.esriGeometry2Dimension
@@ -888,10 +869,6 @@ Namespace ESRI.ArcGIS.Geometry
             m_coords.Add(New NTS.Coordinate(inPoint.X, inPoint.Y))
         End Sub
 
-        Public Sub AddGeometry(ByVal inGeometry As IGeometry, Optional ByRef before As Object = Nothing, Optional ByRef after As Object = Nothing) Implements IGeometryCollection.AddGeometry
-            AddPoint(CType(inGeometry, IPoint))
-        End Sub
-
         Friend Overrides Function Coords() As IEnumerable(Of NTS.Coordinate)
             Return m_coords
         End Function
@@ -937,7 +914,7 @@ Namespace ESRI.ArcGIS.Geometry
             End Get
         End Property
 
-        Public Sub AddGeometry(ByVal inGeometry As IGeometry, Optional ByRef before As Object = Nothing, Optional ByRef after As Object = Nothing) Implements IGeometryCollection.AddGeometry
+        Public Sub AddGeometry(ByVal inGeometry As IGeometry, Optional ByRef before As Object = Nothing, Optional ByRef after As Object = Nothing)
             m_items.Add(inGeometry)
         End Sub
 
@@ -996,12 +973,6 @@ Namespace ESRI.ArcGIS.Geometry
             System = cs
         End Sub
 
-        Public ReadOnly Property Name As String Implements ISpatialReference.Name
-            Get
-                Return System.Name
-            End Get
-        End Property
-
         Public Function Clone() As ESRI.ArcGIS.esriSystem.IClone Implements ESRI.ArcGIS.esriSystem.IClone.Clone
             Return SpatialReferences.FromWkt(Wkt)
         End Function
@@ -1055,20 +1026,6 @@ Namespace ESRI.ArcGIS.Geometry
         ''' <summary>The text the spatial reference was read from (for a .prj file).</summary>
         Function ToWkt(ByVal sr As ISpatialReference) As String
             Return CType(sr, CoordinateSystemBase).Wkt
-        End Function
-
-        Private Const Wgs84Wkt As String = "GEOGCS[""WGS 84"",DATUM[""WGS_1984"",SPHEROID[""WGS 84"",6378137,298.257223563]],PRIMEM[""Greenwich"",0],UNIT[""degree"",0.0174532925199433]]"
-
-        Function Wgs84() As ISpatialReference
-            Return FromWkt(Wgs84Wkt)
-        End Function
-
-        ''' <summary>WGS 84 / UTM in metres, for a zone (1..60) north or south of the equator.</summary>
-        Function Utm(ByVal zone As Integer, ByVal north As Boolean) As ISpatialReference
-            Return FromWkt(String.Format(Globalization.CultureInfo.InvariantCulture,
-                "PROJCS[""WGS 84 / UTM zone {0}{1}"",{2},PROJECTION[""Transverse_Mercator""],PARAMETER[""latitude_of_origin"",0],PARAMETER[""central_meridian"",{3}]," &
-                "PARAMETER[""scale_factor"",0.9996],PARAMETER[""false_easting"",500000],PARAMETER[""false_northing"",{4}],UNIT[""metre"",1]]",
-                zone, If(north, "N", "S"), Wgs84Wkt, zone * 6 - 183, If(north, 0, 10000000)))
         End Function
 
         Function AreEqual(ByVal a As ISpatialReference, ByVal b As ISpatialReference) As Boolean

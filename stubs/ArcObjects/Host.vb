@@ -68,10 +68,8 @@ Namespace ArcMapStandIn
             End Get
             Set(ByVal value As ICommandItem)
                 m_currentTool = value
-                RaiseEvent CurrentToolChanged(Me, EventArgs.Empty)
             End Set
         End Property
-        Public Event CurrentToolChanged As EventHandler
         ''' <summary>While True the map view draws no layers; set back to False it redraws.</summary>
         Public Property PauseDrawing As Boolean Implements IMxApplication2.PauseDrawing
             Get

@@ -23,13 +23,7 @@ Public Class GridWizardTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In m_forms
-            If Not f.IsDisposed Then f.Close() : f.Dispose()
-        Next
-        Try
-            Directory.Delete(m_folder, True)
-        Catch
-        End Try
+        CleanUp(m_forms, m_folder)
     End Sub
 
 #Region "Helpers"
@@ -45,10 +39,6 @@ Public Class GridWizardTests
         Return w
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(ByVal w As Form, ByVal name As String) As T
-        Return CType(w.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Shared Function Btn(ByVal w As Form, ByVal name As String) As Button
         Return Ctl(Of Button)(w, name)
     End Function
@@ -58,53 +48,7 @@ Public Class GridWizardTests
     End Function
 
     Private Shared Function Doc(ByVal w As GridWizardWindow) As IMxDocument
-        Return CType(GetType(GridWizardWindow).GetField("m_application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), ESRI.ArcGIS.Framework.IApplication).Document
-    End Function
-
-    Private Shared Iterator Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        For Each k As Control In c.Controls
-            Yield k
-            For Each x In AllControls(k)
-                Yield x
-            Next
-        Next
-    End Function
-
-    ''' <summary>Answers the dialogs that open next, in order, one action each, from a timer.</summary>
-    Private Shared Function Answer(ByVal ParamArray actions As Action(Of Form)()) As Timer
-        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim pending As New Queue(Of Action(Of Form))(actions)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If Not known.Contains(f) AndAlso f.Visible Then
-                                           known.Add(f)
-                                           Dim act = pending.Dequeue()
-                                           If pending.Count = 0 Then timer.Stop()
-                                           act(f)
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return timer
-    End Function
-
-    ''' <summary>A message box: its title noted, then the button pressed.</summary>
-    Private Shared Function Press(ByVal text As String, Optional ByVal titles As List(Of String) = Nothing) As Action(Of Form)
-        Return Sub(f)
-                   If titles IsNot Nothing Then titles.Add(f.Text)
-                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
-               End Sub
-    End Function
-
-    ''' <summary>A file dialog: the file name typed in, then Save or Open.</summary>
-    Private Shared Function FileName(ByVal file As String) As Action(Of Form)
-        Return Sub(f)
-                   Dim combos = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList AndAlso Not c.Text.Contains("(*.")).ToList()
-                   combos.Last().Text = file
-                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
-               End Sub
+        Return AppOf(w).Document
     End Function
 
     Private Shared Sub AddRows(ByVal w As GridWizardWindow, ByVal ParamArray names As String())
@@ -182,22 +126,9 @@ Public Class GridWizardTests
         Return Ctl(Of CheckBox)(w, name)
     End Function
 
-    ''' <summary>Clicks a button of the window, on its own tab.</summary>
-    Private Shared Sub Click(ByVal w As Form, ByVal name As String)
-        Dim b = Btn(w, name)
-        Dim p As Control = b.Parent
-        Do Until p Is Nothing
-            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
-            p = p.Parent
-        Loop
-        Application.DoEvents()
-        b.PerformClick()
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>The stand-in ArcMap's map view, shown in a form of its own at the screen's top left.</summary>
     Private Function ShowMapView(ByVal w As GridWizardWindow) As Control
-        Dim app As ArcMapStandIn.MxApplication = CType(GetType(GridWizardWindow).GetField("m_application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), ArcMapStandIn.MxApplication)
+        Dim app As ArcMapStandIn.MxApplication = CType(AppOf(w), ArcMapStandIn.MxApplication)
         Dim host As New Form With {.ClientSize = New Size(400, 400), .StartPosition = FormStartPosition.Manual, .Location = New System.Drawing.Point(0, 0)}
         Dim view = app.CreateMapView()
         view.Dock = DockStyle.Fill
@@ -329,7 +260,7 @@ Public Class GridWizardTests
         Assert.NotEqual(red, ColourAt(w, view, 502000, 5506000))
         view.Refresh()
         ' A double-click on the list draws the selected rows too.
-        GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(List(w), New Object() {New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0)})
+        Raise(List(w), "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
         Assert.Equal(cyan, ColourAt(w, view, 510000, 5506000))
     End Sub
 
@@ -606,6 +537,18 @@ Public Class GridWizardTests
     End Sub
 
     <Fact>
+    Public Sub LayerToGridMergedBySortValueMakesOneCellPerValueOverItsFeatures()
+        Dim w = OpenWizard()
+        Click(w, "ButtonGridLayer")
+        Ctl(Of ComboBox)(w, "cmbLayerFeatureLayer").Text = "Districts"
+        Ctl(Of ComboBox)(w, "cmbLayerSort").Text = "REGION"
+        Chk(w, "chkLayerMerge").Checked = True
+        Finish(w)
+        ' Each region is a row of three districts.
+        Assert.Equal({"Centre 500000 5504000 12000 4000", "North 500000 5508000 12000 4000", "South 500000 5500000 12000 4000"}, Rows(w))
+    End Sub
+
+    <Fact>
     Public Sub LayerToGridExpandsPointExtents()
         Dim w = OpenWizard()
         Click(w, "ButtonGridLayer")
@@ -723,18 +666,11 @@ Public Class GridWizardTests
         Assert.Equal(green, ColourAt(w, view, 500000, 5503000))
     End Sub
 
-    <Fact>
-    Public Sub TheGridWizardToolIsGreyedOutBehindTheLicence()
-        Dim tool As New GridWizardCommand
-        tool.OnCreate(ArcMapStandIn.MxApplication.Open())
-        Assert.False(tool.Enabled)
-    End Sub
-
     ''' <summary>The map tool: a window button makes GridWizardCommand current; a press on the map view gives it the shape.</summary>
     <Fact>
     Public Sub TheMapToolHandsAPressOnTheMapViewToTheWindow()
         Dim w = OpenWizard()
-        Dim app As ArcMapStandIn.MxApplication = CType(GetType(GridWizardWindow).GetField("m_application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w), ArcMapStandIn.MxApplication)
+        Dim app As ArcMapStandIn.MxApplication = CType(AppOf(w), ArcMapStandIn.MxApplication)
         Dim tool As New GridWizardCommand
         tool.OnCreate(app)
         Dim item = app.AddCommand(tool)
@@ -749,7 +685,7 @@ Public Class GridWizardTests
         CType(Doc(w).FocusMap, IActiveView).ScreenDisplay.DisplayTransformation.TransformRect(Env(504000, 5501700, 504000, 5501700), d, ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformPosition + ESRI.ArcGIS.Display.esriDisplayTransformationEnum.esriTransformToDevice)
         Cursor.Position = view.PointToScreen(New System.Drawing.Point(d.left, d.top))
         Application.DoEvents()
-        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view, New Object() {New MouseEventArgs(MouseButtons.Left, 1, d.left, d.top, 0)})
+        Raise(view, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, d.left, d.top, 0))
         Assert.Equal({"B"}, SelectedNames(w))
         Assert.Equal("Nothing", GridWizardWindow.m_ActiveMouseTool)
     End Sub

@@ -20,13 +20,7 @@ Public Class IndexingWizardTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each w In m_windows
-            If Not w.IsDisposed Then w.Close() : w.Dispose()
-        Next
-        Try
-            Directory.Delete(m_folder, True)
-        Catch
-        End Try
+        CleanUp(m_windows, m_folder)
     End Sub
 
 #Region "Helpers"
@@ -39,73 +33,14 @@ Public Class IndexingWizardTests
         Return w
     End Function
 
-    Private Shared Function Ctl(Of T As Control)(ByVal w As Form, ByVal name As String) As T
-        Return CType(w.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Iterator Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        For Each k As Control In c.Controls
-            Yield k
-            For Each x In AllControls(k)
-                Yield x
-            Next
-        Next
-    End Function
-
-    ''' <summary>Answers the dialogs that open next, in order, one action each, from a timer.</summary>
-    Private Shared Function Answer(ByVal ParamArray actions As Action(Of Form)()) As Timer
-        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim pending As New Queue(Of Action(Of Form))(actions)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If Not known.Contains(f) AndAlso f.Visible Then
-                                           known.Add(f)
-                                           Dim act = pending.Dequeue()
-                                           If pending.Count = 0 Then timer.Stop()
-                                           act(f)
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return timer
-    End Function
-
-    ''' <summary>Clicks a button of the window on its own tab.</summary>
-    Private Shared Sub Click(ByVal w As IndexingWizardWindow, ByVal button As Button)
-        ShowTabOf(w, button)
-        button.PerformClick()
-        Application.DoEvents()
-    End Sub
-
-    Private Shared Sub ShowTabOf(ByVal w As IndexingWizardWindow, ByVal c As Control)
-        Dim p As Control = c.Parent
-        Do Until p Is Nothing OrElse TypeOf p Is TabPage
-            p = p.Parent
-        Loop
-        If p IsNot Nothing Then w.SSTabSteps.SelectedTab = CType(p, TabPage)
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Raises the control's Click, as a mouse click on it does.</summary>
-    Private Shared Sub ClickControl(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-        Application.DoEvents()
-    End Sub
-
     ''' <summary>A mouse click on the node.</summary>
     Private Shared Sub ClickNode(ByVal node As TreeNode)
-        GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(node.TreeView, New Object() {New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0)})
+        Raise(node.TreeView, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
     End Sub
 
     Private Shared Function LayerNode(ByVal w As IndexingWizardWindow, ByVal name As String) As TreeNode
         Return w.tvwLayers.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = name)
     End Function
-
-    Private Shared Sub ClickButton(ByVal f As Form, ByVal text As String)
-        AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
-    End Sub
 
     ''' <summary>The New Index Database Column dialog: name and data source (its option button), then OK.</summary>
     Private Shared Function NewColumn(ByVal name As String, ByVal source As String, Optional ByVal shownName As List(Of String) = Nothing) As Action(Of Form)
@@ -118,25 +53,9 @@ Public Class IndexingWizardTests
                End Sub
     End Function
 
-    Private Shared Function MessageTitle(ByVal titles As List(Of String), Optional ByVal button As String = "OK") As Action(Of Form)
-        Return Sub(f)
-                   titles.Add(f.Text)
-                   ClickButton(f, button)
-               End Sub
-    End Function
-
-    ''' <summary>A file dialog: the file name typed in, then Save or Open.</summary>
-    Private Shared Function FileName(ByVal file As String) As Action(Of Form)
-        Return Sub(f)
-                   Dim combos = AllControls(f).OfType(Of ComboBox)().Where(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList AndAlso Not c.Text.Contains("(*.")).ToList()
-                   combos.Last().Text = file
-                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
-               End Sub
-    End Function
-
     Private Shared Sub AddColumn(ByVal w As IndexingWizardWindow, ByVal name As String, ByVal source As String)
         Using Answer(NewColumn(name, source))
-            Click(w, w.cmdAdd)
+            Click(w.cmdAdd)
         End Using
     End Sub
 
@@ -171,7 +90,7 @@ Public Class IndexingWizardTests
                                End Sub
         w.txtOutputFile.Text = file
         watch.Start()
-        Click(w, Ctl(Of Button)(w, "ButtonFinish"))
+        Click(w, "ButtonFinish")
         watch.Dispose()
         Dim windows = Application.OpenForms.Cast(Of Form)().Where(Function(x) Not before.Contains(x)).ToList()
         For Each f In windows
@@ -221,12 +140,8 @@ Public Class IndexingWizardTests
         Return w
     End Function
 
-    Private Shared Function App(ByVal w As IndexingWizardWindow) As ESRI.ArcGIS.Framework.IApplication
-        Return CType(GetType(IndexingWizardWindow).GetField("m_application", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w), ESRI.ArcGIS.Framework.IApplication)
-    End Function
-
     Private Shared Function FocusMap(ByVal w As IndexingWizardWindow) As ESRI.ArcGIS.Carto.IMap
-        Return CType(App(w).Document, ESRI.ArcGIS.ArcMapUI.IMxDocument).FocusMap
+        Return CType(AppOf(w).Document, ESRI.ArcGIS.ArcMapUI.IMxDocument).FocusMap
     End Function
 
     Private Shared Sub SelectFeatures(ByVal w As IndexingWizardWindow, ByVal layer As String, ByVal where As String)
@@ -264,7 +179,7 @@ Public Class IndexingWizardTests
     <Fact>
     Public Sub TheAnnotationOptionListsTheAnnotationLayers()
         Dim w = OpenWizard()
-        ShowTabOf(w, w.optListingSourceAnno)
+        ShowTabOf(w.optListingSourceAnno)
 
         w.optListingSourceAnno.Checked = True
         Assert.Equal({"Town Labels"}, w.tvwLayers.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
@@ -314,7 +229,7 @@ Public Class IndexingWizardTests
         Dim shown As New List(Of String)
 
         Using Answer(NewColumn(Nothing, "optTypeLayer", shown))
-            Click(w, w.cmdAdd)
+            Click(w.cmdAdd)
         End Using
         Assert.Equal({"COLUMN1"}, shown.ToArray())
         Assert.Equal({"COLUMN1"}, Items(w.lstListingFields))
@@ -323,7 +238,7 @@ Public Class IndexingWizardTests
         Assert.True(w.optDataSourceLayer.Checked)
 
         Using Answer(NewColumn(Nothing, "optTypeGrid", shown))
-            Click(w, w.cmdAdd)
+            Click(w.cmdAdd)
         End Using
         Assert.Equal("COLUMN2", shown(1))
         Assert.Equal("$$ROW$$COLUMN", w.txtExpression.Text)
@@ -340,8 +255,8 @@ Public Class IndexingWizardTests
         Assert.Equal("$$PAGE_NUMBER", w.txtExpression.Text)
 
         ' "Page Number Column" cleans up to the same name.
-        Using Answer(NewColumn("Page Number Column", "optTypePage"), MessageTitle(titles))
-            Click(w, w.cmdAdd)
+        Using Answer(NewColumn("Page Number Column", "optTypePage"), Press("OK", titles))
+            Click(w.cmdAdd)
         End Using
         Assert.Equal({"Invalid Name"}, titles.ToArray())
         Assert.Equal({"Page_Numbe"}, Items(w.lstListingFields))
@@ -354,8 +269,8 @@ Public Class IndexingWizardTests
         AddColumn(w, "A", "optTypePage")
         AddColumn(w, "B", "optTypeGrid")
 
-        Using Answer(MessageTitle(titles))
-            Click(w, w.cmdAdd)
+        Using Answer(Press("OK", titles))
+            Click(w.cmdAdd)
         End Using
         Assert.Equal({"Unable to Add Column"}, titles.ToArray())
         Assert.Equal({"A", "B"}, Items(w.lstListingFields))
@@ -378,10 +293,10 @@ Public Class IndexingWizardTests
         Assert.Equal("Page $$PAGE_NUMBER", w.txtExpression.Text)
         Assert.True(w.optDataSourceLayer.Checked)
 
-        Click(w, w.cmdDown)
+        Click(w.cmdDown)
         Assert.Equal({"B", "A"}, Items(w.lstListingFields))
         Assert.Equal(1, w.lstListingFields.SelectedIndex)
-        Click(w, w.cmdUp)
+        Click(w.cmdUp)
         Assert.Equal({"A", "B"}, Items(w.lstListingFields))
 
         ' Rename asks for the name, which is cleaned as a new one is.
@@ -390,7 +305,7 @@ Public Class IndexingWizardTests
                          AllControls(f).OfType(Of TextBox)().First().Text = "Grid Cell"
                          ClickButton(f, "OK")
                      End Sub)
-            Click(w, w.cmdRename)
+            Click(w.cmdRename)
         End Using
         Assert.Equal({"A", "Grid_Cell"}, Items(w.lstListingFields))
         Assert.Equal({"A", "Grid_Cell"}, Items(w.lstSortOrder))
@@ -399,7 +314,7 @@ Public Class IndexingWizardTests
         Assert.Equal("$$ROW$$COLUMN", w.txtExpression.Text)
 
         w.lstListingFields.SelectedIndex = 0
-        Click(w, w.cmdRemove)
+        Click(w.cmdRemove)
         Assert.Equal({"Grid_Cell"}, Items(w.lstListingFields))
         Assert.Equal({"Grid_Cell"}, Items(w.lstSortOrder))
         Assert.Equal("$$ROW$$COLUMN", w.txtExpression.Text)
@@ -412,10 +327,10 @@ Public Class IndexingWizardTests
         AddColumn(w, "B", "optTypeGrid")
 
         w.lstSortOrder.SelectedIndex = 1
-        Click(w, w.cmdSortUp)
+        Click(w.cmdSortUp)
         Assert.Equal({"B", "A"}, Items(w.lstSortOrder))
         Assert.Equal({"A", "B"}, Items(w.lstListingFields))
-        Click(w, w.cmdSortDown)
+        Click(w.cmdSortDown)
         Assert.Equal({"A", "B"}, Items(w.lstSortOrder))
     End Sub
 
@@ -424,7 +339,7 @@ Public Class IndexingWizardTests
         Dim w = OpenWizard()
 
         Using Answer(FileName(Path.Combine(m_folder, "index")))
-            Click(w, w.cmdSetNewFileName)
+            Click(w.cmdSetNewFileName)
         End Using
         Assert.Equal(m_folder & "\index.dbf", w.txtOutputFile.Text)
     End Sub
@@ -432,18 +347,19 @@ Public Class IndexingWizardTests
     <Fact>
     Public Sub ThePlainDialogChoosesTheOutputTable()
         Dim w = OpenWizard()
-        ShowTabOf(w, w.lblSetNewGridLayerAlt)
+        ShowTabOf(w.lblSetNewGridLayerAlt)
 
         Using Answer(FileName(Path.Combine(m_folder, "index")))
-            ClickControl(w.lblSetNewGridLayerAlt)
+            Raise(w.lblSetNewGridLayerAlt, "OnClick", EventArgs.Empty)
+            Application.DoEvents()
         End Using
         Assert.Equal(Path.Combine(m_folder, "index.dbf"), w.txtOutputFile.Text)
     End Sub
 
     Private Sub SaveSettings(ByVal w As IndexingWizardWindow, ByVal file As String)
         Dim titles As New List(Of String)
-        Using Answer(FileName(file), MessageTitle(titles))
-            Click(w, w.CmdSave)
+        Using Answer(FileName(file), Press("OK", titles))
+            Click(w.CmdSave)
         End Using
         Assert.Single(titles)
     End Sub
@@ -461,7 +377,7 @@ Public Class IndexingWizardTests
         w.cmbPolygonLayer.SelectedIndex = 1
         w.chkSelectedPolygonsOnly.Checked = True
         w.lstSortOrder.SelectedIndex = 1
-        Click(w, w.cmdSortUp)
+        Click(w.cmdSortUp)
         w.OptSortOrderDescending.Checked = True
         w.chkNumberAwareSorting.Checked = True
         w.txtOutputFile.Text = Path.Combine(m_folder, "out.dbf")
@@ -471,7 +387,7 @@ Public Class IndexingWizardTests
 
         Dim w2 = OpenWizard()
         Using Answer(FileName(first))
-            Click(w2, w2.cmdLoad)
+            Click(w2.cmdLoad)
         End Using
         Assert.Equal({"TOWN", "CELL"}, Items(w2.lstListingFields))
         Assert.Equal({"CELL", "TOWN"}, Items(w2.lstSortOrder))
@@ -494,8 +410,8 @@ Public Class IndexingWizardTests
         File.WriteAllText(other, "[GENERAL]" & vbCrLf & "APPLICATION=SelriNex Layout Manager" & vbCrLf & "DIALOG=Grid Wizard" & vbCrLf & "DIALOG_VERSION=1" & vbCrLf & "[COLUMNS]" & vbCrLf & "COLUMN_COUNT=0" & vbCrLf)
         Dim titles As New List(Of String)
 
-        Using Answer(FileName(other), MessageTitle(titles))
-            Click(w, w.cmdLoad)
+        Using Answer(FileName(other), Press("OK", titles))
+            Click(w.cmdLoad)
         End Using
         Assert.Equal({"File not Valid!"}, titles.ToArray())
         Assert.Equal({"A"}, Items(w.lstListingFields))
@@ -518,7 +434,7 @@ Public Class IndexingWizardTests
         Dim tables = CType(FocusMap(w), ESRI.ArcGIS.Carto.IStandaloneTableCollection)
         Assert.Equal(1, tables.StandaloneTableCount)
         Assert.Equal("towns", tables.StandaloneTable(0).Name)
-        Assert.False(CType(App(w), ESRI.ArcGIS.ArcMapUI.IMxApplication2).PauseDrawing)
+        Assert.False(CType(AppOf(w), ESRI.ArcGIS.ArcMapUI.IMxApplication2).PauseDrawing)
     End Sub
 
     <Fact>
@@ -541,13 +457,13 @@ Public Class IndexingWizardTests
     Public Sub DuplicateRowsAreRemovedOnlyWhenAsked()
         Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
         w.lstListingFields.SelectedIndex = 0
-        Click(w, w.cmdRemove)
+        Click(w.cmdRemove)
         CreateIndex(w, OutputFile("pages.dbf"))
         Assert.Single(ReadDbf(OutputFile("pages.dbf")))
 
         w = WizardFor("Towns", "$$PAGE_NUMBER")
         w.lstListingFields.SelectedIndex = 0
-        Click(w, w.cmdRemove)
+        Click(w.cmdRemove)
         w.chkRemoveDuplicates.Checked = False
         CreateIndex(w, OutputFile("allpages.dbf"))
         Assert.Equal(6, ReadDbf(OutputFile("allpages.dbf")).Count)
@@ -600,7 +516,7 @@ Public Class IndexingWizardTests
     Public Sub DoubleIndexingAgainstTheFrameAndAPolygonLayerKeepsEveryHit()
         Dim w = PolygonWizard(True)
         w.lstListingFields.SelectedIndex = 1
-        Click(w, w.cmdRemove)
+        Click(w.cmdRemove)
         CreateIndex(w, OutputFile("double.dbf"))
         Assert.Equal(AllTowns, Column(ReadDbf(OutputFile("double.dbf")), "TOWN"))
     End Sub
@@ -608,7 +524,7 @@ Public Class IndexingWizardTests
     <Fact>
     Public Sub IndexingAnAnnotationLayerWritesItsText()
         Dim w = OpenWizard()
-        ShowTabOf(w, w.optListingSourceAnno)
+        ShowTabOf(w.optListingSourceAnno)
         w.optListingSourceAnno.Checked = True
         ClickNode(LayerNode(w, "Town Labels"))
         AddColumn(w, "LABEL", "optTypeLayer")
@@ -671,18 +587,18 @@ Public Class IndexingWizardTests
         w.chkIndexPolygonLayer.Checked = True
         Using Answer(MessageText(texts))
             w.txtOutputFile.Text = OutputFile("a.dbf")
-            Click(w, Ctl(Of Button)(w, "ButtonFinish"))
+            Click(w, "ButtonFinish")
         End Using
         w.chkIndexPolygonLayer.Checked = False
         w.txtSampleSize.Text = "many"
         Using Answer(MessageText(texts))
             w.txtOutputFile.Text = OutputFile("b.dbf")
-            Click(w, Ctl(Of Button)(w, "ButtonFinish"))
+            Click(w, "ButtonFinish")
         End Using
         w.txtSampleSize.Text = "500"
         Using Answer(MessageText(texts))
             w.txtOutputFile.Text = OutputFile("missing\c.dbf")
-            Click(w, Ctl(Of Button)(w, "ButtonFinish"))
+            Click(w, "ButtonFinish")
         End Using
 
         Assert.Equal(3, texts.Count)
@@ -698,7 +614,7 @@ Public Class IndexingWizardTests
         Dim w = WizardFor("Towns", "[POP]")
         w.optDataSourceLayer.Checked = True
         w.lstSortOrder.SelectedIndex = 1
-        Click(w, w.cmdSortUp)
+        Click(w.cmdSortUp)
         w.chkNumberAwareSorting.Checked = True
         CreateIndex(w, OutputFile("population.dbf"))
         Assert.Equal({"950", "1800", "2100", "3300", "4200", "12400"}, Column(ReadDbf(OutputFile("population.dbf")), "INFO"))
@@ -714,7 +630,7 @@ Public Class IndexingWizardTests
                          Ctl(Of TextBox)(f, "txtExpression").Text = "[NAME] ([POP])"
                          ClickButton(f, "OK")
                      End Sub)
-            Click(w, w.cmdExpression)
+            Click(w.cmdExpression)
         End Using
         Assert.Contains("[POP]", fields)
         Assert.Equal("[NAME] ([POP])", w.txtExpression.Text)

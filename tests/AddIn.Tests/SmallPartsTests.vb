@@ -35,20 +35,14 @@ Public Class SmallPartsTests
 
     ' Answers the theme dialog once it is open: sets the name and the value of one property, then OK or Cancel.
     Private Shared Function AnswerThemeDialog(newName As String, propertyName As String, newValue As String, ok As Boolean) As Timer
-        Dim answer As New Timer With {.Interval = 100}
-        AddHandler answer.Tick,
-            Sub()
-                Dim dialog = Application.OpenForms.OfType(Of ElveVex.ThemeProperties)().FirstOrDefault()
-                If dialog Is Nothing OrElse Not dialog.Visible Then Return
-                answer.Stop()
-                dialog.txtThemeName.Text = newName
-                For Each row As DataGridViewRow In dialog.grdProperties.Rows
-                    If CStr(row.Cells(0).Value) = propertyName Then row.Cells(1).Value = newValue
-                Next
-                If ok Then dialog.cmdOK.PerformClick() Else dialog.cmdCancel.PerformClick()
-            End Sub
-        answer.Start()
-        Return answer
+        Return Answer(Sub(f)
+                          Dim dialog = CType(f, ElveVex.ThemeProperties)
+                          dialog.txtThemeName.Text = newName
+                          For Each row As DataGridViewRow In dialog.grdProperties.Rows
+                              If CStr(row.Cells(0).Value) = propertyName Then row.Cells(1).Value = newValue
+                          Next
+                          If ok Then dialog.cmdOK.PerformClick() Else dialog.cmdCancel.PerformClick()
+                      End Sub)
     End Function
 
     Private Shared Function SampleTheme() As IPropertySet
