@@ -94,18 +94,7 @@ Public Class MainForm
 
     ''' <summary>A plain property sheet (for the focus map's frame) with the add-in's three property pages.</summary>
     Private Sub ShowPropertySheet()
-        Using sheet As New Form With {.Text = "Data Frame Properties", .Width = 520, .Height = 440, .StartPosition = FormStartPosition.CenterParent}
-            Dim tabs As New TabControl With {.Dock = DockStyle.Fill}
-            For Each page As Control In New Control() {New EvnoLor.SeriesIndexPropertyPage, New LorleDex.DetailFramePropertyPage, New LorvoNia.PageIndexPropertyPage}
-                Dim tab As New TabPage(page.GetType().Name)
-                page.Dock = DockStyle.Fill
-                tab.Controls.Add(page)
-                tabs.TabPages.Add(tab)
-            Next
-            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}
-            sheet.Controls.Add(tabs)
-            sheet.Controls.Add(ok)
-            sheet.AcceptButton = ok
+        Using sheet As New PropertySheet("Data Frame Properties", New IComPropertyPage() {New EvnoLor.SeriesIndexPropertyPage, New LorleDex.DetailFramePropertyPage, New LorvoNia.PageIndexPropertyPage})
             sheet.ShowDialog(Me)
         End Using
     End Sub

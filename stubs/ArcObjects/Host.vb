@@ -238,4 +238,25 @@ Namespace ArcMapStandIn
             If t IsNot Nothing Then t.OnMouseUp(ButtonOf(e.Button), ShiftOf(), e.X, e.Y)
         End Sub
     End Class
+    ''' <summary>ArcMap's property sheet: shows each property page, as the control that it is, on a tab of its own.</summary>
+    Public Class PropertySheet
+        Inherits Form
+        Public ReadOnly Tabs As New TabControl With {.Dock = DockStyle.Fill}
+        Public Sub New(ByVal title As String, ByVal pages As IEnumerable(Of IComPropertyPage))
+            Text = title
+            Width = 520
+            Height = 440
+            StartPosition = FormStartPosition.CenterParent
+            For Each page As Control In pages
+                Dim tab As New TabPage(page.GetType().Name)
+                page.Dock = DockStyle.Fill
+                tab.Controls.Add(page)
+                Tabs.TabPages.Add(tab)
+            Next
+            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}
+            Controls.Add(Tabs)
+            Controls.Add(ok)
+            AcceptButton = ok
+        End Sub
+    End Class
 End Namespace

@@ -10,26 +10,17 @@ Public Class SmallPartsTests
 
     <Fact>
     Public Sub PropertyPagesShowInAPropertySheet()
-        Dim pages As Control() = {New EvnoLor.SeriesIndexPropertyPage, New LorleDex.DetailFramePropertyPage, New LorvoNia.PageIndexPropertyPage}
-        Using sheet As New Form, tabs As New TabControl
-            tabs.Dock = DockStyle.Fill
-            sheet.Controls.Add(tabs)
-            For Each page As Control In pages
-                Dim tab As New TabPage(page.GetType().Name)
-                page.Dock = DockStyle.Fill
-                tab.Controls.Add(page)
-                tabs.TabPages.Add(tab)
-            Next
+        Dim pages As IComPropertyPage() = {New EvnoLor.SeriesIndexPropertyPage, New LorleDex.DetailFramePropertyPage, New LorvoNia.PageIndexPropertyPage}
+        Using sheet As New ArcMapStandIn.PropertySheet("Data Frame Properties", pages)
             sheet.Show()
             Application.DoEvents()
             For Each page As Control In pages
-                tabs.SelectedTab = CType(page.Parent, TabPage)
+                sheet.Tabs.SelectedTab = CType(page.Parent, TabPage)
                 Application.DoEvents()
-                Assert.IsAssignableFrom(Of IComPropertyPage)(page)
                 Assert.True(page.Visible)
                 Assert.Same(sheet, page.FindForm())
             Next
-            Assert.Equal(3, tabs.TabCount)
+            Assert.Equal(3, sheet.Tabs.TabCount)
         End Using
     End Sub
 
