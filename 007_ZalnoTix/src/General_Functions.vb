@@ -165,21 +165,19 @@ Public Module General_Functions
 #Region "Page and map units"
 
     ''' <summary>
-    ''' The layout's map frame element whose map has the given name, or Nothing.
+    ''' The layout's map frame element whose map has the given name, wherever it lies on the
+    ''' layout, or Nothing.
     ''' </summary>
     Public Function FindDataFrame(ByVal pMxDoc As IMxDocument, ByVal sMapName As String) As IMapFrame
         Dim pGraphicsContainer As IGraphicsContainer = pMxDoc.PageLayout
-        Dim pPageView As IActiveView = pMxDoc.PageLayout
-        Dim pEnumElement As IEnumElement = pGraphicsContainer.LocateElementsByEnvelope(pPageView.FullExtent)
-        If pEnumElement Is Nothing Then Return Nothing
-        pEnumElement.Reset()
-        Dim pElement As IElement = pEnumElement.Next
+        pGraphicsContainer.Reset()
+        Dim pElement As IElement = pGraphicsContainer.Next
         Do While Not pElement Is Nothing
             If TypeOf pElement Is IMapFrame Then
                 Dim pMapFrame As IMapFrame = pElement
                 If pMapFrame.Map.Name = sMapName Then Return pMapFrame
             End If
-            pElement = pEnumElement.Next
+            pElement = pGraphicsContainer.Next
         Loop
         Return Nothing
     End Function

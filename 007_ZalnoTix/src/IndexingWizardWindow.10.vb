@@ -48,7 +48,7 @@ Partial Public Class IndexingWizardWindow
         pWsf = New ShapefileWorkspaceFactory
 
         ' When the folder is missing, a message is shown and the function returns Nothing.
-        If Dir(sPath) = "" Then
+        If Not IO.Directory.Exists(sPath.Replace("\"c, IO.Path.DirectorySeparatorChar)) Then
             MsgBox("Folder does not exist: " & vbCr & sPath)
             Exit Function
         End If
@@ -235,6 +235,16 @@ Partial Public Class IndexingWizardWindow
                 SampleSizeReached = True
             End If
         End If
+
+    End Function
+
+    Public Function Env2Polygon(ByRef pEnv As IEnvelope) As IPolygon
+        Dim pPolygon As ISegmentCollection
+
+        pPolygon = New ESRI.ArcGIS.Geometry.Polygon
+        pPolygon.SetRectangle(pEnv)
+
+        Env2Polygon = pPolygon
 
     End Function
 

@@ -102,7 +102,7 @@ Partial Public Class IndexingWizardWindow
 		'Check to see if the folder of the output file exists
 		Dim sTempFolder As String
 		sTempFolder = RemoveFileName(sOutputFileName)
-		If Dir(sTempFolder) = "" Then
+		If Not IO.Directory.Exists(sTempFolder.Replace("\"c, IO.Path.DirectorySeparatorChar)) Then
 			MsgBox("Folder does not exist: " & vbCr & sTempFolder)
 			Exit Sub
 		End If

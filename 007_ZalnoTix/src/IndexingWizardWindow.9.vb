@@ -112,6 +112,17 @@ Partial Public Class IndexingWizardWindow
         ' The insert cursor buffers rows (useBuffering True); buffered rows reach the table only
         ' when Flush is called at the end of this method.
         pRowBufferCursor = pIndexTable.Insert(True)
+        'The table and row of the polygon layer that defines the page, which SourceType 2
+        'expressions read on both the annotation and the feature path
+        pPolygonFeatureClass = pPolygonLayer.FeatureClass
+        pPolygonDisplayTable = pPolygonLayer
+        If TypeOf pPolygonDisplayTable.DisplayTable Is IRelQueryTable Then
+            pPolygonTable = pPolygonDisplayTable.DisplayTable
+            pPolygonRow = pPolygonTable.GetRow(pPolygonFeature.OID)
+        Else
+            pPolygonTable = pPolygonFeatureClass
+            pPolygonRow = pPolygonFeature
+        End If
         '-------------------------------------------------------------------------------
         'Determine which type of layer we are indexing
         '-------------------------------------------------------------------------------
@@ -561,18 +572,6 @@ Partial Public Class IndexingWizardWindow
                         Else
                             pTableForFields = pFeatureClass
                             pRowForFields = pFeature
-                        End If
-                        'The same for the polygon layer that defines the page
-                        pPolygonFeatureClass = pPolygonLayer.FeatureClass
-                        pPolygonDisplayTable = pPolygonLayer
-                        ' pPolygonTable and pPolygonRow, which SourceType 2 expressions read, are
-                        ' set only on this feature path.
-                        If TypeOf pPolygonDisplayTable.DisplayTable Is IRelQueryTable Then
-                            pPolygonTable = pPolygonDisplayTable.DisplayTable
-                            pPolygonRow = pPolygonTable.GetRow(pPolygonFeature.OID)
-                        Else
-                            pPolygonTable = pPolygonFeatureClass
-                            pPolygonRow = pPolygonFeature
                         End If
                         '-------------------------------------------------------------------------------
                         'For this feature we need to get the value of the fields

@@ -62,6 +62,8 @@ Namespace ESRI.ArcGIS.Carto
     End Interface
     Public Interface IGraphicsContainer
         Function LocateElementsByEnvelope(ByVal Envelope As IEnvelope) As IEnumElement
+        Sub Reset()
+        Function [Next]() As IElement
     End Interface
     Public Interface IGraphicsContainerSelect
         ReadOnly Property ElementSelectionCount As Integer
@@ -457,6 +459,13 @@ Namespace ESRI.ArcGIS.Carto
         Public Function LocateElementsByEnvelope(ByVal Envelope As IEnvelope) As IEnumElement Implements IGraphicsContainer.LocateElementsByEnvelope
             Return New RowCursor(Elements().Where(Function(el) Intersects(el.Geometry, Envelope)))
         End Function
+        Private m_next As IEnumElement
+        Public Sub Reset() Implements IGraphicsContainer.Reset
+            m_next = New RowCursor(Elements())
+        End Sub
+        Public Function [Next]() As IElement Implements IGraphicsContainer.Next
+            Return m_next.Next
+        End Function
         Private Function Elements() As List(Of IElement)
             Dim list As New List(Of IElement)
             Dim fieldIndex As Integer = FeatureClass.FindField(TextField)
@@ -650,6 +659,13 @@ Namespace ESRI.ArcGIS.Carto
 
         Public Function LocateElementsByEnvelope(ByVal Envelope As IEnvelope) As IEnumElement Implements IGraphicsContainer.LocateElementsByEnvelope
             Return New RowCursor(Elements.Where(Function(el) Intersects(el.Geometry, Envelope)))
+        End Function
+        Private m_next As IEnumElement
+        Public Sub Reset() Implements IGraphicsContainer.Reset
+            m_next = New RowCursor(Elements)
+        End Sub
+        Public Function [Next]() As IElement Implements IGraphicsContainer.Next
+            Return m_next.Next
         End Function
         Public ReadOnly Property ElementSelectionCount As Integer Implements IGraphicsContainerSelect.ElementSelectionCount
             Get
@@ -890,6 +906,13 @@ Namespace ESRI.ArcGIS.Carto
         End Sub
         Public Function LocateElementsByEnvelope(ByVal Envelope As IEnvelope) As IEnumElement Implements IGraphicsContainer.LocateElementsByEnvelope
             Return New RowCursor(New IElement() {Frame}.Where(Function(el) Intersects(el.Geometry, Envelope)))
+        End Function
+        Private m_next As IEnumElement
+        Public Sub Reset() Implements IGraphicsContainer.Reset
+            m_next = New RowCursor(New IElement() {Frame})
+        End Sub
+        Public Function [Next]() As IElement Implements IGraphicsContainer.Next
+            Return m_next.Next
         End Function
     End Class
 

@@ -15,8 +15,6 @@ Public Class IndexingWizardTests
 
     Public Sub New()
         Directory.CreateDirectory(m_folder)
-        ' Create Index finds the output folder by its first file.
-        File.WriteAllText(Path.Combine(m_folder, "readme.txt"), "Indexing Wizard test output")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -335,13 +333,16 @@ Public Class IndexingWizardTests
     End Sub
 
     <Fact>
-    Public Sub TheFolderDialogChoosesTheOutputTable()
-        Dim w = OpenWizard()
+    Public Sub TheFolderDialogChoosesTheOutputTableInANewEmptyFolder()
+        Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
+        Dim folder = Directory.CreateDirectory(Path.Combine(m_folder, "out")).FullName
 
-        Using Answer(FileName(Path.Combine(m_folder, "index")))
+        Using Answer(FileName(Path.Combine(folder, "index")))
             Click(w.cmdSetNewFileName)
         End Using
-        Assert.Equal(m_folder & "\index.dbf", w.txtOutputFile.Text)
+        Assert.Equal(folder & "\index.dbf", w.txtOutputFile.Text)
+        CreateIndex(w, w.txtOutputFile.Text)
+        Assert.Equal(AllTowns, Column(ReadDbf(Path.Combine(folder, "index.dbf")), "NAME"))
     End Sub
 
     <Fact>
@@ -533,6 +534,46 @@ Public Class IndexingWizardTests
 
         CreateIndex(w, OutputFile("labels.dbf"))
         Assert.Equal(AllTowns, Column(ReadDbf(OutputFile("labels.dbf")), "LABEL"))
+    End Sub
+
+    <Fact>
+    Public Sub IndexingAnAnnotationLayerAgainstThePolygonLayerGivesEachLabelItsPolygon()
+        Dim w = OpenWizard()
+        ShowTabOf(w.optListingSourceAnno)
+        w.optListingSourceAnno.Checked = True
+        ClickNode(LayerNode(w, "Town Labels"))
+        w.chkIndexBoundary.Checked = False
+        w.chkIndexPolygonLayer.Checked = True
+        w.cmbPolygonLayer.SelectedIndex = 1
+        AddColumn(w, "LABEL", "optTypeLayer")
+        AddColumn(w, "DISTRICT", "optTypePolygonLayer")
+
+        CreateIndex(w, OutputFile("labeldistricts.dbf"))
+        ' Bridgeton's label crosses the line between two districts, and is in both.
+        Assert.Equal({"Ashby=Northfield", "Bridgeton=Central", "Bridgeton=Westbrook", "Kelsey=Eastmoor", "Midtown=Central", "Millford=Southgate", "Southam=Marshend"}, ReadDbf(OutputFile("labeldistricts.dbf")).Select(Function(r) r("LABEL") & "=" & r("DISTRICT")).ToArray())
+    End Sub
+
+    ''' <summary>A wizard indexing Towns against the map frame, which is moved wholly off the page.</summary>
+    Private Function WizardWithTheFrameOffThePage() As IndexingWizardWindow
+        Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
+        Dim doc = CType(AppOf(w).Document, ESRI.ArcGIS.ArcMapUI.IMxDocument)
+        Dim offPage As ESRI.ArcGIS.Geometry.IEnvelope = New ESRI.ArcGIS.Geometry.Envelope
+        offPage.PutCoords(20, 20, 30, 27)
+        CType(ZalnoTix.General_Functions.FindDataFrame(doc, doc.FocusMap.Name), ESRI.ArcGIS.Carto.IElement).Geometry = offPage
+        Return w
+    End Function
+
+    <Fact>
+    Public Sub AMapFrameOffThePageIsSkippedOnlyWhenTheMapMustBeOnThePage()
+        Dim w = WizardWithTheFrameOffThePage()
+        Assert.True(w.chkMapOnLayout.Checked)
+        CreateIndex(w, OutputFile("onpage.dbf"))
+        Assert.Empty(ReadDbf(OutputFile("onpage.dbf")))
+
+        w = WizardWithTheFrameOffThePage()
+        w.chkMapOnLayout.Checked = False
+        CreateIndex(w, OutputFile("anywhere.dbf"))
+        Assert.Equal(AllTowns, Column(ReadDbf(OutputFile("anywhere.dbf")), "NAME"))
     End Sub
 
     <Fact>
