@@ -77,6 +77,7 @@ namespace ElveVex
 				functionReturnValue = false;
 			}
 			
+			pThemeProps.Dispose();
 			return functionReturnValue;
 		}
 		
