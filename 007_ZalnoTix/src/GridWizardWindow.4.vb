@@ -87,6 +87,7 @@ Partial Public Class GridWizardWindow
         ' The shapefile filter is the default, to match the default name "Grids.shp".
         pGXFilterColl.AddFilter(pShapeFileFilter, True)
         pGXFilterColl.AddFilter(pPersonalGDBFilter, False)
+        pGXFilterColl.AddFilter(pFileGDBFilter, False)
 
 
         pGxDialog.Title = "Create Grid Dataset"

@@ -329,9 +329,15 @@ Public Class GridWizardTests
         AddRows(w, "A1", "A2")
         Dim gdb = Path.Combine(m_folder, "Maps.gdb")
         Directory.CreateDirectory(gdb)
-        Using Answer(FileName(Path.Combine(gdb, "Pages")), Press("No"))
+        ' The dialog offers the file geodatabase among the types it saves.
+        Dim types As New List(Of String)
+        Using Answer(Sub(f)
+                         types.AddRange(AllControls(f).OfType(Of ComboBox)().SelectMany(Function(c) c.Items.Cast(Of Object)()).Select(Function(i) i.ToString()))
+                         FileName(Path.Combine(gdb, "Pages"))(f)
+                     End Sub, Press("No"))
             Btn(w, "OK_Button").PerformClick()
         End Using
+        Assert.Contains("File geodatabase feature class (in *.gdb)", types)
         Dim fc = CType(New FileGDBWorkspaceFactory().OpenFromFile(gdb, 0), IFeatureWorkspace).OpenFeatureClass("Pages")
         Assert.Equal({"A1", "A2"}, Features(fc).OrderBy(Function(t) t.Item1).Select(Function(t) t.Item2).ToArray())
     End Sub
