@@ -235,8 +235,8 @@ Partial Public Class GridWizardWindow
         pSelectedGridsIndex.Sort()
         For pSelectedRow = 1 To pNumSelected
             pRowIndex = pSelectedGridsIndex.Item(pSelectedRow - 1)
-            If pRowIndex = 0 Then
-                Continue For 'skip over 0th element
+            If pRowIndex = pSelectedRow - 1 Then
+                Continue For 'skip over 0th element and the selected rows directly below it
             End If
             Dim row As DataGridViewRow = DataGridViewGridList.Rows.Item(CInt(pRowIndex))
             Dim values() As Object = New Object() _
@@ -261,11 +261,11 @@ Partial Public Class GridWizardWindow
         End If
         For pSelectedRow = 1 To pNumSelected
             pRowIndex = pSelectedGridsIndex.Item(pSelectedRow - 1)
-            ' Each moved row now sits at its old index minus one. Row 0 was not moved and is
-            ' reselected where it is.
-            If pRowIndex > 0 Then
+            ' Each moved row now sits at its old index minus one. The rows at the top were not
+            ' moved and are reselected where they are.
+            If pRowIndex > pSelectedRow - 1 Then
                 DataGridViewGridList.Rows.Item(pRowIndex - 1).Selected = True
-            ElseIf pRowIndex = 0 Then
+            ElseIf pRowIndex = pSelectedRow - 1 Then
                 DataGridViewGridList.Rows.Item(pRowIndex).Selected = True
             End If
         Next
@@ -285,8 +285,9 @@ Partial Public Class GridWizardWindow
             ' above it that has not moved yet. With rows 3 and 4 of 10 selected, 4 goes to 5, then
             ' 3 goes to 4.
             pRowIndex = pSelectedGridsIndex.Item(pNumSelected - pSelectedRow)
-            ' The last row cannot go lower and is left in place.
-            If pRowIndex < DataGridViewGridList.RowCount - 1 Then
+            ' The last row, and selected rows directly above it, cannot go lower and are left in
+            ' place.
+            If pRowIndex < DataGridViewGridList.RowCount - pSelectedRow Then
                 Dim row As DataGridViewRow = DataGridViewGridList.Rows.Item(CInt(pRowIndex))
                 Dim values() As Object = New Object() _
                     {row.Cells(0).Value, _
@@ -307,10 +308,11 @@ Partial Public Class GridWizardWindow
         End If
         For pSelectedRow = 1 To pNumSelected
             pRowIndex = pSelectedGridsIndex.Item(pSelectedRow - 1)
-            ' This follows the same rule as the move: index i becomes i+1, and the last row stays.
-            If pRowIndex < DataGridViewGridList.RowCount - 1 Then
+            ' This follows the same rule as the move: index i becomes i+1, and the rows at the
+            ' bottom stay.
+            If pRowIndex < DataGridViewGridList.RowCount - 1 - (pNumSelected - pSelectedRow) Then
                 DataGridViewGridList.Rows.Item(pRowIndex + 1).Selected = True
-            ElseIf pRowIndex = DataGridViewGridList.RowCount - 1 Then
+            ElseIf pRowIndex = DataGridViewGridList.RowCount - 1 - (pNumSelected - pSelectedRow) Then
                 DataGridViewGridList.Rows.Item(pRowIndex).Selected = True
             End If
         Next

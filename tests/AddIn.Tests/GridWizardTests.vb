@@ -711,6 +711,24 @@ Public Class GridWizardTests
     End Sub
 #End Region
 
+#Region "Issue 17: the order buttons at the list's ends, Layer to Grid on awkward layers"
+    <Fact>
+    Public Sub UpOneAndDownOneLeaveASelectedBlockAtTheEndOfTheListInOrder()
+        Dim w = OpenWizard()
+        AddRows(w, "A", "B", "C", "D", "E")
+        ' A and B are at the top already; D still goes up past C.
+        SelectRows(w, 0, 1, 3)
+        Btn(w, "ButtonUpOne").PerformClick()
+        Assert.Equal({"A", "B", "D", "C", "E"}, Names(w))
+        Assert.Equal({"A", "B", "D"}, SelectedNames(w))
+        ' C and E at the bottom stay; A still goes down past B.
+        SelectRows(w, 0, 3, 4)
+        Btn(w, "ButtonDownOne").PerformClick()
+        Assert.Equal({"B", "A", "D", "C", "E"}, Names(w))
+        Assert.Equal({"A", "C", "E"}, SelectedNames(w))
+    End Sub
+#End Region
+
 #Region "General_Functions: the rules the grids rest on"
     <Fact>
     Public Sub CellNamesUseLettersOrDigitsPaddedToTheLongestName()
