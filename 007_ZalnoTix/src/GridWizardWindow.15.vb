@@ -166,11 +166,13 @@ Partial Public Class GridWizardWindow
         ProgressBarGridWizard.Visible = True
 
         ' The first row is read before the loop to seed valLast, so the first feature does not
-        ' close an empty group.
+        ' close an empty group. With no rows the loop below does not run.
         pRow = pDDFeatureCursor.NextRow
-        lngOID = pRow.OID
-        pDDFeature = pDDFeatureClass.GetFeature(lngOID)
-        valLast = pDDFeature.Value(nField)
+        If Not pRow Is Nothing Then
+            lngOID = pRow.OID
+            pDDFeature = pDDFeatureClass.GetFeature(lngOID)
+            valLast = pDDFeature.Value(nField)
+        End If
 
         nFirst = True
         val = 0

@@ -727,6 +727,18 @@ Public Class GridWizardTests
         Assert.Equal({"B", "A", "D", "C", "E"}, Names(w))
         Assert.Equal({"A", "C", "E"}, SelectedNames(w))
     End Sub
+
+    <Fact>
+    Public Sub LayerToGridAddsNoRowWhenTheDefinitionQueryMatchesNoFeature()
+        Dim w = OpenWizard()
+        CType(General_Functions.FindFeatureLayer("Districts", Doc(w).FocusMap), IFeatureLayerDefinition).DefinitionExpression = "NAME = 'Nowhere'"
+        Click(w, "ButtonGridLayer")
+        Ctl(Of ComboBox)(w, "cmbLayerFeatureLayer").Text = "Districts"
+        Ctl(Of ComboBox)(w, "cmbLayerSort").Text = "NAME"
+        Finish(w)
+        Assert.Equal(0, List(w).Rows.Count)
+        Assert.True(Ctl(Of SplitContainer)(w, "SplitContainer1").Panel2Collapsed)
+    End Sub
 #End Region
 
 #Region "General_Functions: the rules the grids rest on"
