@@ -198,7 +198,7 @@ Partial Public Class GridWizardWindow
                 ' Merge depends on the ascending sort keeping equal sort values adjacent. A change
                 ' of value closes the current group: expand it, write it under the previous value,
                 ' then start a new group from this feature.
-                If pDDFeature.Value(nField) <> valLast Then
+                If Not Object.Equals(pDDFeature.Value(nField), valLast) Then
                     If nExpand <> 0 Then
                         pEnv.Expand(nExpand, nExpand, False)
                     End If
@@ -207,7 +207,7 @@ Partial Public Class GridWizardWindow
                         If bNoSort = True Then
                             sNName = ""
                         Else
-                            sNName = valLast
+                            sNName = valLast & ""
                         End If
 
                         nWest = pEnv.LowerLeft.X
@@ -257,7 +257,7 @@ Partial Public Class GridWizardWindow
                         If bNoSort = True Then
                             sNName = ""
                         Else
-                            sNName = pDDFeature.Value(nField)
+                            sNName = pDDFeature.Value(nField) & ""
                         End If
 
                         nWest = pEnv.LowerLeft.X
@@ -296,7 +296,7 @@ Partial Public Class GridWizardWindow
                     If bNoSort = True Then
                         sNName = ""
                     Else
-                        sNName = pDDFeature.Value(nField)
+                        sNName = pDDFeature.Value(nField) & ""
                     End If
 
                     nWest = pEnv.LowerLeft.X

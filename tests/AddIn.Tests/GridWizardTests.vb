@@ -28,11 +28,11 @@ Public Class GridWizardTests
 
 #Region "Helpers"
     ''' <summary>The window as GridWizardCommand.OnClick makes it, on the stand-in ArcMap with the sample map.</summary>
-    Private Function OpenWizard() As GridWizardWindow
+    Private Function OpenWizard(Optional ByVal app As ESRI.ArcGIS.Framework.IApplication = Nothing) As GridWizardWindow
         Dim w As New GridWizardWindow
         w.Width = 587
         w.Height = 600
-        w.ArcGISApplication = ArcMapStandIn.MxApplication.Open()
+        w.ArcGISApplication = If(app, ArcMapStandIn.MxApplication.Open())
         w.Show()
         Application.DoEvents()
         m_forms.Add(w)
@@ -738,6 +738,31 @@ Public Class GridWizardTests
         Finish(w)
         Assert.Equal(0, List(w).Rows.Count)
         Assert.True(Ctl(Of SplitContainer)(w, "SplitContainer1").Panel2Collapsed)
+    End Sub
+
+    ''' <summary>A grid without a name is written with a null Name; Layer to Grid takes it back with a blank name, alone or merged.</summary>
+    <Fact>
+    Public Sub LayerToGridNamesAFeatureWithANullSortValueBlank()
+        Dim w = OpenWizard()
+        List(w).Rows.Add("A1", 501000, 5501000, 2000, 1500, 10000, 0)
+        List(w).Rows.Add(Nothing, 505000, 5501000, 2000, 1500, 10000, 0)
+        Dim gdb = Path.Combine(m_folder, "Maps.gdb")
+        Directory.CreateDirectory(gdb)
+        Using Answer(FileName(Path.Combine(gdb, "Pages")), Press("Yes"))
+            Btn(w, "OK_Button").PerformClick()
+        End Using
+        Dim w2 = OpenWizard(AppOf(w))
+        Click(w2, "ButtonGridLayer")
+        Ctl(Of ComboBox)(w2, "cmbLayerFeatureLayer").Text = "Pages"
+        Ctl(Of ComboBox)(w2, "cmbLayerSort").Text = "Name"
+        Finish(w2)
+        Assert.Equal({" 505000 5501000 2000 1500", "A1 501000 5501000 2000 1500"}, Rows(w2))
+        Click(w2, "ButtonGridLayer")
+        Ctl(Of ComboBox)(w2, "cmbLayerFeatureLayer").Text = "Pages"
+        Ctl(Of ComboBox)(w2, "cmbLayerSort").Text = "Name"
+        Chk(w2, "chkLayerMerge").Checked = True
+        Finish(w2)
+        Assert.Equal({" 505000 5501000 2000 1500", "A1 501000 5501000 2000 1500"}, Rows(w2).Skip(2).ToArray())
     End Sub
 #End Region
 
