@@ -67,7 +67,7 @@ Partial Public Class GridWizardWindow
             Exit Sub
         End If
 
-        dLayerExpand = txtLayerExpand.Text
+        If IsNumeric(txtLayerExpand.Text) Then dLayerExpand = txtLayerExpand.Text
 
         blnLineLayer = (pLayer.FeatureClass.ShapeType = esriGeometryType.esriGeometryPolyline)
         If blnLineLayer = False Then

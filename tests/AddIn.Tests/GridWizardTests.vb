@@ -764,6 +764,25 @@ Public Class GridWizardTests
         Finish(w2)
         Assert.Equal({" 505000 5501000 2000 1500", "A1 501000 5501000 2000 1500"}, Rows(w2).Skip(2).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub TextInTheExpansionBoxIsRefusedAndLeavesTheLineImportWorking()
+        Dim w = OpenWizard()
+        Click(w, "ButtonGridLayer")
+        Ctl(Of ComboBox)(w, "cmbLayerFeatureLayer").Text = "Towns"
+        Txt(w, "txtLayerExpand").Text = "wide"
+        Dim seen As New List(Of String)
+        Using Answer(Press("OK", seen))
+            Finish(w)
+        End Using
+        Assert.Equal({"Layer Grid Wizard"}, seen)
+        Assert.Equal(0, List(w).Rows.Count)
+        Click(w, "ButtonGridToolCancel")
+        Click(w, "ButtonGridLine")
+        Ctl(Of ComboBox)(w, "cmbLGLayer").Text = "Roads"
+        Click(w, "ButtonLGImport")
+        Assert.Equal(20, Ctl(Of DataGridView)(w, "DataGridViewLGPointList").Rows.Count)
+    End Sub
 #End Region
 
 #Region "General_Functions: the rules the grids rest on"
