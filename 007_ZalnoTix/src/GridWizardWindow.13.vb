@@ -31,11 +31,6 @@ Partial Public Class GridWizardWindow
         Dim pMxDoc As IMxDocument = TryCast(m_application.Document, IMxDocument)
         Dim pActiveView As IActiveView = pMxDoc.ActiveView
         Dim pScreenDisp As IScreenDisplay = pActiveView.ScreenDisplay
-        ' Draws directly to the screen with no cache, so the outlines are not stored in the map
-        ' and disappear on the next refresh. StartDrawing must be paired with the FinishDrawing
-        ' call below.
-        pScreenDisp.StartDrawing(pScreenDisp.hDC, esriScreenCache.esriNoScreenCache)
-        pScreenDisp.SetSymbol(FENDEVEX.SimpleRGBOutlineSymbol(255, 0, 0, 2))
 
         Dim x1, x2, y1, y2, dWidth, dHeight As Double
         Dim iRow, iColumn As Object
@@ -62,6 +57,11 @@ Partial Public Class GridWizardWindow
         End If
 
         Dim EnvelopeOrigin As IEnvelope
+        ' Draws directly to the screen with no cache, so the outlines are not stored in the map
+        ' and disappear on the next refresh. StartDrawing must be paired with the FinishDrawing
+        ' call below, so it comes after the reads of the sizes and the selected row, which can fail.
+        pScreenDisp.StartDrawing(pScreenDisp.hDC, esriScreenCache.esriNoScreenCache)
+        pScreenDisp.SetSymbol(FENDEVEX.SimpleRGBOutlineSymbol(255, 0, 0, 2))
         ' Always steps from the lower-left origin whatever page order is chosen. The order only
         ' changes numbering and list position, not which cells are produced, apart from rounding.
         For iRow = 1 To RowCount

@@ -235,6 +235,9 @@ Partial Public Class GridWizardWindow
             End If
         Next
 
+        ' In layout view, the extent in map units is converted to page units so it lines up with
+        ' the page.
+        If TypeOf pMxDoc.ActiveView Is IPageLayout Then pEnv = TransformRectFromMapToPageUnits(pEnv, pMxDoc)
         pPol = Env2Polygon(pEnv)
 
         ' The outline is drawn straight to the screen and is not stored in the map, so the next

@@ -182,7 +182,9 @@ Partial Public Class GridWizardWindow
             lngOID = pRow.OID
             pDDFeature = pDDFeatureClass.GetFeature(lngOID)
 
-            If pDDFeature.Shape.IsEmpty = True Then GoTo GetNextRecord
+            ' An empty shape is skipped, except as the last row of a merge, which writes the
+            ' final group.
+            If pDDFeature.Shape.IsEmpty = True And Not (chkLayerMerge.Checked = True And val = Count) Then GoTo GetNextRecord
             ' ShapeCopy lets the projection below change only the copy, not the stored feature.
             pGeom = pDDFeature.ShapeCopy
 
@@ -331,6 +333,7 @@ GetNextRecord:
             pRow = pDDFeatureCursor.NextRow
 
         Loop
+        If System.Runtime.InteropServices.Marshal.IsComObject(pDDFeatureCursor) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(pDDFeatureCursor)
 
         ProgressBarGridWizard.Visible = False
         lblNote.Text = "Note: Order of the grids in the list is the order of the pages in the map series."

@@ -293,8 +293,8 @@ Partial Public Class GridWizardWindow
         Loop
 
         ' One Break closes all merged features, named after the last feature read. It is added
-        ' even when no feature was imported.
-        If chkLGMergeFeatures.Checked = True Then
+        ' only after a vertex, so a run that imports no feature adds none.
+        If chkLGMergeFeatures.Checked = True AndAlso DataGridViewLGPointList.RowCount > 0 AndAlso CStr(DataGridViewLGPointList.Rows(DataGridViewLGPointList.RowCount - 1).Cells(0).Value) <> "Break" Then
             DataGridViewLGPointList.Rows.Add("Break", sFeatureName)
         End If
 
