@@ -270,7 +270,8 @@ Partial Public Class IndexingWizardWindow
                                 ' SourceType picks where a field's value comes from. 0 is the
                                 ' element's text. 1 is an expression on the series page. 2 is an
                                 ' expression used only when double indexing. Fields are processed
-                                ' in list order.
+                                ' in list order, all into one row buffer for this element.
+                                pRowBuffer = m_pIndexTempTable.CreateRowBuffer
                                 For I = 0 To lstListingFields.Items.Count - 1
 
                                     sFieldName = lstListingFields.Items.Item(I).ToString
@@ -278,10 +279,9 @@ Partial Public Class IndexingWizardWindow
                                     iSourceType = CShort(pPropertySet.GetProperty("SourceType"))
                                     sExpression = CStr(pPropertySet.GetProperty("Expression"))
                                     If iSourceType = 0 Then
-                                        ' In this branch only a type 0 field creates a row buffer.
-                                        ' Fields of type 1 and 2 write into the buffer created
-                                        ' last, so the order of the fields in the list matters.
-                                        pRowBuffer = m_pIndexTempTable.CreateRowBuffer
+                                        ' An expression field listed before this one has set
+                                        ' sLabel to its own value, so the text is read again.
+                                        sLabel = Trim(pIndexedTextElement.Text)
                                         pRowBuffer.Value(m_pIndexTempTable.FindField(sFieldName)) = sLabel
                                         If sLabel <> "" Then
                                             bShowPitWarning = False
@@ -457,6 +457,7 @@ Partial Public Class IndexingWizardWindow
                             If sLabel = "" Then
                             Else
 
+                                pRowBuffer = m_pIndexTempTable.CreateRowBuffer
                                 For I = 0 To lstListingFields.Items.Count - 1
 
                                     sFieldName = lstListingFields.Items.Item(I).ToString
@@ -464,7 +465,7 @@ Partial Public Class IndexingWizardWindow
                                     iSourceType = CShort(pPropertySet.GetProperty("SourceType"))
                                     sExpression = CStr(pPropertySet.GetProperty("Expression"))
                                     If iSourceType = 0 Then
-                                        pRowBuffer = m_pIndexTempTable.CreateRowBuffer
+                                        sLabel = Trim(pIndexedTextElement.Text)
                                         pRowBuffer.Value(m_pIndexTempTable.FindField(sFieldName)) = sLabel
                                         If sLabel <> "" Then
                                             bShowPitWarning = False

@@ -277,6 +277,7 @@ Partial Public Class IndexingWizardWindow
                                     nExpression = pPropertySet.GetProperty("Expression")
                                     If nSourceType = 0 Then
                                         'Normal Annotation - the text is the table value
+                                        sAnnoText = Trim(pTextElement.Text)
                                         pRowBuffer.Value(pIndexTable.FindField(sFieldName)) = sAnnoText
                                         If sAnnoText <> "" Then bEmptyRowAll = False
                                     ElseIf nSourceType = 1 Then
@@ -429,6 +430,7 @@ Partial Public Class IndexingWizardWindow
                                     nExpression = pPropertySet.GetProperty("Expression")
                                     If nSourceType = 0 Then
                                         'Normal Annotation - the text is the table value
+                                        sAnnoText = Trim(pTextElement.Text)
                                         pRowBuffer.Value(pIndexTable.FindField(sFieldName)) = sAnnoText
                                         If sAnnoText <> "" Then bEmptyRowAll = False
                                     ElseIf nSourceType = 1 Then

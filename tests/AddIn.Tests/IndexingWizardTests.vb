@@ -553,6 +553,35 @@ Public Class IndexingWizardTests
         Assert.Equal({"Ashby=Northfield", "Bridgeton=Central", "Bridgeton=Westbrook", "Kelsey=Eastmoor", "Midtown=Central", "Millford=Southgate", "Southam=Marshend"}, ReadDbf(OutputFile("labeldistricts.dbf")).Select(Function(r) r("LABEL") & "=" & r("DISTRICT")).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub AColumnListedBeforeTheLabelColumnLeavesTheLabelItsText()
+        ' Against the map frame: the page number, then the label.
+        Dim w = OpenWizard()
+        ShowTabOf(w.optListingSourceAnno)
+        w.optListingSourceAnno.Checked = True
+        ClickNode(LayerNode(w, "Town Labels"))
+        w.chkIndexGrid.Checked = False
+        AddColumn(w, "PAGE", "optTypePage")
+        AddColumn(w, "LABEL", "optTypeLayer")
+        CreateIndex(w, OutputFile("pagelabels.dbf"))
+        Dim rows = ReadDbf(OutputFile("pagelabels.dbf"))
+        Assert.Equal(AllTowns, Column(rows, "LABEL"))
+        Assert.All(Column(rows, "PAGE"), Sub(v) Assert.Equal("1", v))
+
+        ' Against the polygon layer: the polygon, then the label.
+        w = OpenWizard()
+        ShowTabOf(w.optListingSourceAnno)
+        w.optListingSourceAnno.Checked = True
+        ClickNode(LayerNode(w, "Town Labels"))
+        w.chkIndexBoundary.Checked = False
+        w.chkIndexPolygonLayer.Checked = True
+        w.cmbPolygonLayer.SelectedIndex = 1
+        AddColumn(w, "DISTRICT", "optTypePolygonLayer")
+        AddColumn(w, "LABEL", "optTypeLayer")
+        CreateIndex(w, OutputFile("districtlabels.dbf"))
+        Assert.Equal({"Central=Bridgeton", "Central=Midtown", "Eastmoor=Kelsey", "Marshend=Southam", "Northfield=Ashby", "Southgate=Millford", "Westbrook=Bridgeton"}, ReadDbf(OutputFile("districtlabels.dbf")).Select(Function(r) r("DISTRICT") & "=" & r("LABEL")).ToArray())
+    End Sub
+
     ''' <summary>A wizard indexing Towns against the map frame, which is moved wholly off the page.</summary>
     Private Function WizardWithTheFrameOffThePage() As IndexingWizardWindow
         Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
