@@ -360,11 +360,15 @@ Partial Public Class IndexingWizardWindow
                             End If
                         End If
                     End If
-                    ' This check leaves only the layer loop for the current polygon.
+                    ' This check leaves the layer loop for the current polygon; the one below
+                    ' stops the polygon loop as well.
                     If SampleSizeReached Then
                         Exit For
                     End If
                 Next nLayer
+                If SampleSizeReached Then
+                    Exit While
+                End If
 
 
                 pFeature = pCursor.NextFeature

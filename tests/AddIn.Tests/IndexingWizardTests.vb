@@ -651,6 +651,14 @@ Public Class IndexingWizardTests
     End Sub
 
     <Fact>
+    Public Sub TheSampleSizeStopsTheIndexingAgainstThePolygonLayer()
+        Dim w = PolygonWizard(False)
+        w.txtSampleSize.Text = "1"
+        CreateIndex(w, OutputFile("polygonsample.dbf"))
+        Assert.InRange(ReadDbf(OutputFile("polygonsample.dbf")).Count, 2, 5)
+    End Sub
+
+    <Fact>
     Public Sub CreateIndexRefusesAMissingPolygonLayerABadSampleSizeAndAMissingFolder()
         Dim texts As New List(Of String)
         Dim w = WizardFor("Towns", "$$PAGE_NUMBER")
