@@ -374,6 +374,11 @@ Partial Public Class IndexingWizardWindow
                 pFeature = pCursor.NextFeature
             End While
 
+            Dim MarshalRCount As Integer = 0
+            Do
+                If System.Runtime.InteropServices.Marshal.IsComObject(pCursor) Then MarshalRCount = System.Runtime.InteropServices.Marshal.ReleaseComObject(pCursor)
+            Loop While MarshalRCount > 0
+
         End If
 
     End Sub

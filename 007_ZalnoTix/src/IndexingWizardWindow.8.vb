@@ -122,7 +122,7 @@ Partial Public Class IndexingWizardWindow
                 End If
 
                 If pFeatureLayer Is Nothing Then
-                    Exit Sub
+                    GoTo FlushInsertCursor
                 End If
 
                 pIndexedFDOGraphicsLayer = pFeatureLayer
@@ -135,7 +135,7 @@ Partial Public Class IndexingWizardWindow
                 pIndexEnvelope.Expand(3, 3, True)
 
                 pEnumElement = pIndexedGraphicsContainer.LocateElementsByEnvelope(pIndexEnvelope)
-                If pEnumElement Is Nothing Then Exit Sub
+                If pEnumElement Is Nothing Then GoTo FlushInsertCursor
                 pEnumElement.Reset()
                 pIndexedElement = pEnumElement.Next
                 Do Until pIndexedElement Is Nothing
@@ -349,7 +349,7 @@ Partial Public Class IndexingWizardWindow
                 End If
 
                 If pFeatureLayer Is Nothing Then
-                    Exit Sub
+                    GoTo FlushInsertCursor
                 End If
 
                 pIndexedCoverageAnnotation = pFeatureLayer
@@ -361,7 +361,7 @@ Partial Public Class IndexingWizardWindow
                 ' Unlike the graphics-layer branch, this envelope is not expanded.
                 pIndexEnvelope = pIndexingShape.Envelope
                 pEnumElement = pIndexedCoverageAnnotation.GenerateGraphics(pIndexEnvelope, pDisplay, False)
-                If pEnumElement Is Nothing Then Exit Sub
+                If pEnumElement Is Nothing Then GoTo FlushInsertCursor
                 pEnumElement.Reset()
                 pIndexedElement = pEnumElement.Next
                 Do Until pIndexedElement Is Nothing
@@ -525,7 +525,7 @@ Partial Public Class IndexingWizardWindow
             End If
 
             If pFeatureLayer Is Nothing Then
-                Exit Sub
+                GoTo FlushInsertCursor
             End If
             pFeatureLayerDefinition = pFeatureLayer
             sExpression = ""
@@ -546,7 +546,7 @@ Partial Public Class IndexingWizardWindow
             End If
 
             If pIndexedFeatureCursor Is Nothing Then
-                Exit Sub
+                GoTo FlushInsertCursor
             End If
             pIndexedFeature = pIndexedFeatureCursor.NextFeature
 
@@ -735,9 +735,13 @@ Partial Public Class IndexingWizardWindow
 
                 pIndexedFeature = pIndexedFeatureCursor.NextFeature
             Loop
+            Do
+                If System.Runtime.InteropServices.Marshal.IsComObject(pIndexedFeatureCursor) Then iReturn = System.Runtime.InteropServices.Marshal.ReleaseComObject(pIndexedFeatureCursor)
+            Loop While iReturn > 0
 
         End If
-        ' Writes the buffered rows to the temporary table.
+        ' Writes the buffered rows to the temporary table. Every early exit above comes here too.
+FlushInsertCursor:
         pCursor.Flush()
         iReturn = 0
         ' Releases repeatedly until the count reaches zero, so the cursor is let go now rather

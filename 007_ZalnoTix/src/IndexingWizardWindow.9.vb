@@ -93,6 +93,7 @@ Partial Public Class IndexingWizardWindow
         '-------------------------------------------------------------------------------
         Dim pIndexTable As ITable
         Dim pRowBufferCursor As ICursor
+        Dim MarshalRCount As Integer
         '-------------------------------------------------------------------------------
         'For Section based indexing
         '-------------------------------------------------------------------------------
@@ -137,7 +138,7 @@ Partial Public Class IndexingWizardWindow
                 pFeatureLayer = pIndexedLayer
                 If pFeatureLayer Is Nothing Then
                     'No graphics
-                    Exit Sub
+                    GoTo FlushInsertCursor
                 End If
                 pGraphicsLayer = pFeatureLayer
                 pGraphicsContainer = pGraphicsLayer
@@ -152,7 +153,7 @@ Partial Public Class IndexingWizardWindow
                 pElementCollection = pGraphicsContainer.LocateElementsByEnvelope(pEnvelope)
                 If pElementCollection Is Nothing Then
                     'No graphics
-                    Exit Sub
+                    GoTo FlushInsertCursor
                 End If
                 pElementCollection.Reset()
                 pElement = pElementCollection.Next
@@ -315,7 +316,7 @@ Partial Public Class IndexingWizardWindow
                 pFeatureLayer = pIndexedLayer
                 If pFeatureLayer Is Nothing Then
                     'No graphics
-                    Exit Sub
+                    GoTo FlushInsertCursor
                 End If
                 ' A real annotation layer has no stored elements to search. Text elements are
                 ' generated for the polygon's envelope using the active view's screen display, and
@@ -329,7 +330,7 @@ Partial Public Class IndexingWizardWindow
                 pElementCollection = pCoverageAnnotationLayer.GenerateGraphics(pEnvelope, pDisplay, False)
                 If pElementCollection Is Nothing Then
                     'No graphics
-                    Exit Sub
+                    GoTo FlushInsertCursor
                 End If
                 pElementCollection.Reset()
                 pElement = pElementCollection.Next
@@ -466,7 +467,7 @@ Partial Public Class IndexingWizardWindow
             'Indexing Feature
             '===============================================================================
             pFeatureLayer = pIndexedLayer
-            If pFeatureLayer Is Nothing Then Exit Sub
+            If pFeatureLayer Is Nothing Then GoTo FlushInsertCursor
             pFeatureLayerDefinition = pFeatureLayer
             'Definition and or subset expression of layer - preSQL
             sPreString = ""
@@ -476,7 +477,7 @@ Partial Public Class IndexingWizardWindow
             'Include selected Only Layers
             pFeatureCursor = SpatialQuery(pFeatureLayer, pGeometry, esriSpatialRelEnum.esriSpatialRelIntersects, sPreString, chkSelectedOnly.CheckState = CheckState.Checked)
             If pFeatureCursor Is Nothing Then
-                Exit Sub
+                GoTo FlushInsertCursor
             End If
             pFeature = pFeatureCursor.NextFeature
             Do Until pFeature Is Nothing
@@ -647,14 +648,19 @@ Partial Public Class IndexingWizardWindow
                 End If
                 pFeature = pFeatureCursor.NextFeature
             Loop
+            Do
+                If System.Runtime.InteropServices.Marshal.IsComObject(pFeatureCursor) Then MarshalRCount = System.Runtime.InteropServices.Marshal.ReleaseComObject(pFeatureCursor)
+            Loop While MarshalRCount > 0
         End If
 
         ' Flush writes the buffered rows. ReleaseComObject returns the remaining reference count,
         ' so the loop runs until the cursor's wrapper holds none. The cursor's hold on the index
-        ' table then ends now rather than at garbage collection.
+        ' table then ends now rather than at garbage collection. Every early exit above comes here
+        ' too.
+FlushInsertCursor:
         pRowBufferCursor.Flush()
 
-        Dim MarshalRCount As Integer = 0
+        MarshalRCount = 0
         Do
             If System.Runtime.InteropServices.Marshal.IsComObject(pRowBufferCursor) Then MarshalRCount = System.Runtime.InteropServices.Marshal.ReleaseComObject(pRowBufferCursor)
         Loop While MarshalRCount > 0
