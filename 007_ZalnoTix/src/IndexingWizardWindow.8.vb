@@ -610,14 +610,14 @@ Partial Public Class IndexingWizardWindow
                             bCrossesIsOk = True
                             bOverlapsIsOk = True
                             ' If a relational test raises an error, its flag keeps the True set
-                            ' just above, so the feature is treated as inside the page. In Visual
-                            ' Basic this handler stays in effect until the procedure exits, so any
-                            ' later error in the method is also passed over.
+                            ' just above, so the feature is treated as inside the page. The
+                            ' handler is turned off again after the three tests.
                             On Error Resume Next
                             ' Despite the variable's name, this holds the result of Contains.
                             bIntersectIsOk = pIndexShapeRelOp.Contains(pIndexedShapeGeometry)
                             bCrossesIsOk = pIndexShapeRelOp.Crosses(pIndexedShapeGeometry)
                             bOverlapsIsOk = pIndexShapeRelOp.Overlaps(pIndexedShapeGeometry)
+                            On Error GoTo 0
                             ' Keeps features that the page contains, crosses or overlaps.
                             If bIntersectIsOk = True Or bCrossesIsOk = True Or bOverlapsIsOk = True Then
                             Else
