@@ -44,7 +44,7 @@ Partial Public Class IndexingWizardWindow
 				Exit Sub
 			Else
 				' The sample size must be numeric and at least 1.
-				If CShort(txtSampleSize.Text) < 1 Then
+				If CLng(txtSampleSize.Text) < 1 Then
 					MsgBox("Invalid Sample Size!", MsgBoxStyle.Critical)
 					Exit Sub
 				End If
@@ -346,14 +346,15 @@ Partial Public Class IndexingWizardWindow
 				pRowBuffer.Value(CInt(iField)) = sValue
 				
 				' The object ID column is left out of the duplicate key, so two rows that differ
-				' only by object ID still count as duplicates.
+				' only by object ID still count as duplicates. Each value goes in with its length,
+				' so values that split differently never join to the same key.
 				If pRow.HasOID = True Then
 					If pCleanIndexDBF.OIDFieldName = pCleanIndexDBF.Fields.Field(CInt(iField)).Name Then
 					Else
-						sRowString = sRowString & sValue
+						sRowString = sRowString & Len(sValue) & ":" & sValue
 					End If
 				Else
-					sRowString = sRowString & sValue
+					sRowString = sRowString & Len(sValue) & ":" & sValue
 				End If
 			Next iCount
 			
@@ -381,6 +382,13 @@ Partial Public Class IndexingWizardWindow
 		
 		'REMEMBER to FLUSH the Insert cursor to force the writes to occur
 		pCursor2.Flush()
+		Dim MarshalRCount As Integer = 0
+		Do
+			If System.Runtime.InteropServices.Marshal.IsComObject(pCursor2) Then MarshalRCount = System.Runtime.InteropServices.Marshal.ReleaseComObject(pCursor2)
+		Loop While MarshalRCount > 0
+		Do
+			If System.Runtime.InteropServices.Marshal.IsComObject(pCursor) Then MarshalRCount = System.Runtime.InteropServices.Marshal.ReleaseComObject(pCursor)
+		Loop While MarshalRCount > 0
 		
         Call ShowProgress("Done", True)
 
