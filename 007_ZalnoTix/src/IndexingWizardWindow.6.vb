@@ -240,6 +240,10 @@ Partial Public Class IndexingWizardWindow
                                                 pPageFeature = pMapSeriesManager.GetPageFeature(vLocPage)
                                                 pPageLayers = pMapSeriesManager.IndexLayer
                                             Else
+                                                ' Unless a thematic page is found below, no page.
+                                                vIsMapSeries = False
+                                                pPageFeature = Nothing
+                                                pPageLayers = Nothing
 
                                                 'This MapBook starts the new DataFrame pages with 2, continuing. - NAD#1194
                                                 pThemeMgr = New ElveVex.FENDEVEXThematicSeriesManager
@@ -248,6 +252,7 @@ Partial Public Class IndexingWizardWindow
                                                     pThemeMgr.SetMapFrame(pMapFrame)
                                                     vPageView = pThemeMgr.PageCount
                                                     If vPageView > 1 Then
+                                                        vIsMapSeries = True
                                                         For k = 1 To vPageView
                                                             ' The thematic series repeats the map series pages
                                                             ' once per theme, so whole series lengths are taken
@@ -326,6 +331,10 @@ Partial Public Class IndexingWizardWindow
                                         pPageFeature = pMapSeriesManager.GetPageFeature(CLng(i))
                                         pPageLayers = pMapSeriesManager.IndexLayer
                                     Else
+                                        ' Unless a thematic page is found below, no page.
+                                        vIsMapSeries = False
+                                        pPageFeature = Nothing
+                                        pPageLayers = Nothing
                                         'This MapBook starts the new DataFrame pages with 2, continuing. - NAD#1194
                                         pThemeMgr = New ElveVex.FENDEVEXThematicSeriesManager
                                         vCurrentPage = i
@@ -333,6 +342,7 @@ Partial Public Class IndexingWizardWindow
                                             pThemeMgr.SetMapFrame(pMapFrame)
                                             vPageView = pThemeMgr.PageCount
                                             If vPageView > 1 Then
+                                                vIsMapSeries = True
                                                 For k = 1 To vPageView
                                                     vCurrentPage = i - (k * pMapSeriesManager.PageCount)
                                                     If vCurrentPage <= pMapSeriesManager.PageCount Then
