@@ -522,15 +522,27 @@ Public Class IndexingWizardTests
         Assert.Equal(AllTowns, Column(ReadDbf(OutputFile("double.dbf")), "TOWN"))
     End Sub
 
-    <Fact>
-    Public Sub IndexingAnAnnotationLayerWritesItsText()
+    ''' <summary>A wizard indexing Town Labels as annotation, against the map frame or against the polygon layer.</summary>
+    Private Function AnnotationWizard(ByVal againstPolygons As Boolean) As IndexingWizardWindow
         Dim w = OpenWizard()
         ShowTabOf(w.optListingSourceAnno)
         w.optListingSourceAnno.Checked = True
         ClickNode(LayerNode(w, "Town Labels"))
+        If againstPolygons Then
+            w.chkIndexBoundary.Checked = False
+            w.chkIndexPolygonLayer.Checked = True
+            w.cmbPolygonLayer.SelectedIndex = 1
+        Else
+            w.chkIndexGrid.Checked = False
+        End If
+        Return w
+    End Function
+
+    <Fact>
+    Public Sub IndexingAnAnnotationLayerWritesItsText()
+        Dim w = AnnotationWizard(False)
         AddColumn(w, "LABEL", "optTypeLayer")
         Assert.Equal("$$ANNOTATION_TEXT", w.txtExpression.Text)
-        w.chkIndexGrid.Checked = False
 
         CreateIndex(w, OutputFile("labels.dbf"))
         Assert.Equal(AllTowns, Column(ReadDbf(OutputFile("labels.dbf")), "LABEL"))
@@ -538,13 +550,7 @@ Public Class IndexingWizardTests
 
     <Fact>
     Public Sub IndexingAnAnnotationLayerAgainstThePolygonLayerGivesEachLabelItsPolygon()
-        Dim w = OpenWizard()
-        ShowTabOf(w.optListingSourceAnno)
-        w.optListingSourceAnno.Checked = True
-        ClickNode(LayerNode(w, "Town Labels"))
-        w.chkIndexBoundary.Checked = False
-        w.chkIndexPolygonLayer.Checked = True
-        w.cmbPolygonLayer.SelectedIndex = 1
+        Dim w = AnnotationWizard(True)
         AddColumn(w, "LABEL", "optTypeLayer")
         AddColumn(w, "DISTRICT", "optTypePolygonLayer")
 
@@ -556,11 +562,7 @@ Public Class IndexingWizardTests
     <Fact>
     Public Sub AColumnListedBeforeTheLabelColumnLeavesTheLabelItsText()
         ' Against the map frame: the page number, then the label.
-        Dim w = OpenWizard()
-        ShowTabOf(w.optListingSourceAnno)
-        w.optListingSourceAnno.Checked = True
-        ClickNode(LayerNode(w, "Town Labels"))
-        w.chkIndexGrid.Checked = False
+        Dim w = AnnotationWizard(False)
         AddColumn(w, "PAGE", "optTypePage")
         AddColumn(w, "LABEL", "optTypeLayer")
         CreateIndex(w, OutputFile("pagelabels.dbf"))
@@ -569,13 +571,7 @@ Public Class IndexingWizardTests
         Assert.All(Column(rows, "PAGE"), Sub(v) Assert.Equal("1", v))
 
         ' Against the polygon layer: the polygon, then the label.
-        w = OpenWizard()
-        ShowTabOf(w.optListingSourceAnno)
-        w.optListingSourceAnno.Checked = True
-        ClickNode(LayerNode(w, "Town Labels"))
-        w.chkIndexBoundary.Checked = False
-        w.chkIndexPolygonLayer.Checked = True
-        w.cmbPolygonLayer.SelectedIndex = 1
+        w = AnnotationWizard(True)
         AddColumn(w, "DISTRICT", "optTypePolygonLayer")
         AddColumn(w, "LABEL", "optTypeLayer")
         CreateIndex(w, OutputFile("districtlabels.dbf"))
