@@ -112,21 +112,19 @@ Partial Public Class clsExtension
         ' The esriFramework.AppRef ProgID returns the application this code is running in, not a
         ' new instance.
         Dim AppType As System.Type = System.Type.GetTypeFromProgID("esriFramework.AppRef")
-        Dim AppObj As Object = System.Activator.CreateInstance(AppType)
-        Dim AppRef As ESRI.ArcGIS.Framework.IApplication = AppObj
-        Dim arcMap As IMxDocument = AppRef.Document
+        Dim AppRef As ESRI.ArcGIS.Framework.IApplication = System.Activator.CreateInstance(AppType)
         Dim uid As IUID = New UID
         uid.Value = "esriArcMapUI.FeatureLayerContextMenu"
         ' TryCast yields Nothing when the menu is absent or is not a command bar, and then nothing
         ' is added.
-        Dim toolBar As ICommandBar = TryCast(AppRef.Document.CommandBars.Find(uid, False, False), ICommandBar)
-        If (Not toolBar Is Nothing) Then
+        Dim contextMenu As ICommandBar = TryCast(AppRef.Document.CommandBars.Find(uid, False, False), ICommandBar)
+        If (Not contextMenu Is Nothing) Then
             ' Type.Missing leaves Add's optional position argument out, so the command goes in the
             ' default place.
-            Dim customTool As Object = System.Type.Missing
+            Dim position As Object = System.Type.Missing
             uid = New UID
             uid.Value = "DrasaRa.LegendLabeler"
-            toolBar.Add(uid, customTool)
+            contextMenu.Add(uid, position)
         End If
         uid = Nothing
     End Sub
@@ -142,18 +140,16 @@ Partial Public Class clsExtension
         End If
 
         Dim AppType As System.Type = System.Type.GetTypeFromProgID("esriFramework.AppRef")
-        Dim AppObj As Object = System.Activator.CreateInstance(AppType)
-        Dim AppRef As ESRI.ArcGIS.Framework.IApplication = AppObj
-        Dim arcMap As IMxDocument = AppRef.Document
+        Dim AppRef As ESRI.ArcGIS.Framework.IApplication = System.Activator.CreateInstance(AppType)
         Dim uid As IUID = New UID
 
         uid.Value = "esriArcMapUI.FeatureLayerContextMenu"
-        Dim toolBar As ICommandBar = TryCast(AppRef.Document.CommandBars.Find(uid, False, False), ICommandBar)
-        If (Not toolBar Is Nothing) Then
-            Dim customTool As Object = System.Type.Missing
+        Dim contextMenu As ICommandBar = TryCast(AppRef.Document.CommandBars.Find(uid, False, False), ICommandBar)
+        If (Not contextMenu Is Nothing) Then
+            Dim position As Object = System.Type.Missing
             uid = New UID
             uid.Value = "DrasaRa.LegendLabeler"
-            toolBar.Add(uid, customTool)
+            contextMenu.Add(uid, position)
         End If
         uid = Nothing
 
