@@ -85,11 +85,7 @@ namespace ElveVex
 		{
 			get
 			{
-				string ThemeName = null;
-				
-				ThemeName = m_sThemeName;
-				
-				return ThemeName;
+				return m_sThemeName;
 			}
 		}
 		
@@ -97,11 +93,7 @@ namespace ElveVex
 		{
 			get
 			{
-				IPropertySet ThemeProperties = null;
-				
-				ThemeProperties = m_pThemeProperties;
-				
-				return ThemeProperties;
+				return m_pThemeProperties;
 			}
 		}
 		
