@@ -147,9 +147,9 @@ Public NotInheritable Class IndexingWizardCommand
         'Restore the window if it is minimized
         If (m_IndexingWizardWindow.WindowState = FormWindowState.Minimized) Then _
     m_IndexingWizardWindow.WindowState = FormWindowState.Normal
-        ' -8 is GWL_HWNDPARENT. Making the application window the owner keeps the wizard above it
+        ' Making the application window the owner keeps the wizard above it
         ' and minimizes the two together.
-        SetWindowLong(m_IndexingWizardWindow.Handle.ToInt32, (-8), (m_application.hWnd))
+        SetWindowLong(m_IndexingWizardWindow.Handle.ToInt32, GWL_HWNDPARENT, m_application.hWnd)
 
     End Sub
 
