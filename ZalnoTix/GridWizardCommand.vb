@@ -168,8 +168,7 @@ Public NotInheritable Class GridWizardCommand
 
         If application Is Nothing Then Return Nothing
         Dim pDoc As IMxDocument = TryCast(application.Document, IMxDocument)
-        Dim pActiveView As IActiveView = pDoc.ActiveView
-        Return pActiveView
+        Return pDoc.ActiveView
     End Function
 
     Private Sub SelectExtent(ByVal activeView As IActiveView, Optional ByVal ShiftKeyDown As Boolean = False, Optional ByVal DrawOnScreen As Boolean = True)
