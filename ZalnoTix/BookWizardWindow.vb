@@ -9,7 +9,7 @@ Public Class BookWizardWindow
     End Sub
 
     ''' <summary>
-    ''' Set by BookWizardCommand; the window has no job yet that reads it.
+    ''' Set by BookWizardCommand; nothing in the window reads it yet.
     ''' </summary>
     Public WriteOnly Property ArcGISApplication() As ESRI.ArcGIS.Framework.IApplication
         Set(ByVal value As ESRI.ArcGIS.Framework.IApplication)
