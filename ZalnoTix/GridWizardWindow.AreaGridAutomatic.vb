@@ -186,10 +186,10 @@ Partial Public Class GridWizardWindow
 
         If optAGRowIDTypeAlpha.Checked = True Then
             'Eg: if have 156 rows you need AAA1 (where the first two A are the char letters) 
-            lngSize = CType(26, Long)
+            lngSize = 26
         Else 'optAGRowIDTypeAlpha.Checked = False Then
             'Eg: if have 1560 rows you need 0001 (ie 4  numbers)
-            lngSize = CType(10, Long)
+            lngSize = 10
         End If
         ' lngSize is the label base: 26 letters or 10 digits. The length is sized for the highest
         ' label, which is the row count plus the starting number minus 1. For example, 12 rows
@@ -198,10 +198,10 @@ Partial Public Class GridWizardWindow
 
         If optAGColIDTypeAlpha.Checked = True Then
             'Eg: if have 156 rows you need AAA1 (where the first two A are the char letters) 
-            lngSize = CType(26, Long)
+            lngSize = 26
         Else 'optAGColIDTypeAlpha.Checked = False Then
             'Eg: if have 1560 rows you need 0001 (ie 4  numbers)
-            lngSize = CType(10, Long)
+            lngSize = 10
         End If
         lngMinimumColumnCellNameLength = General_Functions.CalculateGridMinimumCellNameLength(dblSizeColumns + CType(txtAGStartingColumnNumber.Text, Double) - 1, lngSize)
 
@@ -261,7 +261,7 @@ Partial Public Class GridWizardWindow
                     'the automatic generated grids get a generated alpha-numeric identifying name if requested
                     If Me.chkAGAddPageNames.Checked = True Then
                         'create the page name
-                        strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), CType(optAGRowIDTypeAlpha.Checked, Boolean), CType(optAGColIDTypeAlpha.Checked, Boolean), strSeperator, CType(optAGGridIDOrderRow.Checked, Boolean))
+                        strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), optAGRowIDTypeAlpha.Checked, optAGColIDTypeAlpha.Checked, strSeperator, optAGGridIDOrderRow.Checked)
                     Else
                         ' With naming off, each page still gets an empty string, so the name cell
                         ' is never left null.
@@ -336,7 +336,7 @@ Partial Public Class GridWizardWindow
                         'the automatic generated grids get a generated alpha-numeric identifying name if requested
                         If Me.chkAGAddPageNames.Checked = True Then
                             'create the page name
-                            strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), CType(optAGRowIDTypeAlpha.Checked, Boolean), CType(optAGColIDTypeAlpha.Checked, Boolean), strSeperator, CType(optAGGridIDOrderRow.Checked, Boolean))
+                            strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), optAGRowIDTypeAlpha.Checked, optAGColIDTypeAlpha.Checked, strSeperator, optAGGridIDOrderRow.Checked)
                         Else
                             strPageNameBuffer = ""
                         End If

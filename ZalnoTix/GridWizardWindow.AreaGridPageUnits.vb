@@ -412,7 +412,7 @@ Partial Public Class GridWizardWindow
 
         ' Find returns Nothing when the command is not on any command bar, and then the current
         ' tool is left unchanged.
-        pMouseCmdTool = DirectCast((m_application.Document.CommandBars.Find(pUID, False, False)), ICommandItem)
+        pMouseCmdTool = m_application.Document.CommandBars.Find(pUID, False, False)
 
         If Not (pMouseCmdTool Is Nothing) Then
             m_application.CurrentTool = pMouseCmdTool
@@ -452,7 +452,7 @@ Partial Public Class GridWizardWindow
         End If
         ' With no screen cache the outline is drawn straight to the window and is not kept when
         ' the view redraws.
-        pScreenDisplay.StartDrawing(pScreenDisplay.hDC, CInt(esriScreenCache.esriNoScreenCache))
+        pScreenDisplay.StartDrawing(pScreenDisplay.hDC, esriScreenCache.esriNoScreenCache)
         pScreenDisplay.SetSymbol(General_Functions.SimpleRGBOutlineSymbol(255, 0, 0, 2))
         pScreenDisplay.DrawPolygon(pGridRect)
         pScreenDisplay.FinishDrawing()

@@ -128,10 +128,10 @@ Partial Public Class GridWizardWindow
         Next row
 
         Dim sName As String = txtMergeName.Text
-        Dim dOriginX As Double = CDbl(pEnv.LowerLeft.X)
-        Dim dOriginY As Double = CDbl(pEnv.LowerLeft.Y)
-        Dim dWidth As Double = CDbl(pEnv.Width)
-        Dim dHeight As Double = CDbl(pEnv.Height)
+        Dim dOriginX As Double = pEnv.LowerLeft.X
+        Dim dOriginY As Double = pEnv.LowerLeft.Y
+        Dim dWidth As Double = pEnv.Width
+        Dim dHeight As Double = pEnv.Height
 
         ' A merged cell starts with no move offsets.
         Dim dMoveX As Double = 0.0
@@ -345,7 +345,7 @@ Partial Public Class GridWizardWindow
         pUID.Value = "{F062E438-594D-4884-9493-6F9BC48540EE}"
 
         Dim pTool As ICommandItem
-        pTool = CType(m_application.Document.CommandBars.Find(pUID, False, False), ICommandItem)
+        pTool = m_application.Document.CommandBars.Find(pUID, False, False)
 
         ' If the command is not found, the current tool stays as it is but the rest of the setup
         ' still runs.

@@ -72,7 +72,7 @@ Partial Public Class GridWizardWindow
                 x2 = CDbl(x1 + (iColumn - 1) * dWidth)
                 y2 = CDbl(y1 + (iRow - 1) * dHeight)
 
-                Dim CurrentGridPolygon As IGeometry = CreateRectFromOriginAndSize(CDbl(x2), CDbl(y2), dWidth, dHeight, 0)
+                Dim CurrentGridPolygon As IGeometry = CreateRectFromOriginAndSize(x2, y2, dWidth, dHeight, 0)
 
                 ' Grid values are in map units, so on the layout view they must be converted to
                 ' page units or the outlines land in the wrong place.
@@ -196,10 +196,10 @@ Partial Public Class GridWizardWindow
                     End If
 
                     If chkSplitAddPageNames.Checked Then
-                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), CInt(SplitGridCellNameLength), CInt(SplitGridColIDNameLength),
+                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), SplitGridCellNameLength, SplitGridColIDNameLength,
                                                                 CInt(txtSplitStartingRowNumber.Text), CInt(txtSplitStartingColumnNumber.Text),
-                                                                CBool(optSplitRowIDTypeAlpha.Checked), CBool(optSplitColIDTypeAlpha.Checked), "",
-                                                                CBool(OptSplitGridIdOrderRow.Checked))
+                                                                optSplitRowIDTypeAlpha.Checked, optSplitColIDTypeAlpha.Checked, "",
+                                                                OptSplitGridIdOrderRow.Checked)
                     Else
                         CurrentPageName = ("")
                     End If
@@ -273,10 +273,10 @@ Partial Public Class GridWizardWindow
                     End If
 
                     If chkSplitAddPageNames.Checked Then
-                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), CInt(SplitGridCellNameLength), CInt(SplitGridColIDNameLength),
+                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), SplitGridCellNameLength, SplitGridColIDNameLength,
                                                                 CInt(txtSplitStartingRowNumber.Text), CInt(txtSplitStartingColumnNumber.Text),
-                                                                CBool(optSplitRowIDTypeAlpha.Checked), CBool(optSplitColIDTypeAlpha.Checked), "",
-                                                                CBool(OptSplitGridIdOrderRow.Checked))
+                                                                optSplitRowIDTypeAlpha.Checked, optSplitColIDTypeAlpha.Checked, "",
+                                                                OptSplitGridIdOrderRow.Checked)
                     Else
                         CurrentPageName = ("")
                     End If
