@@ -131,8 +131,8 @@ Partial Public Class GridWizardWindow
         Dim lngSize As Long
         Dim strPageNameBuffer As String
 
-        Dim dblTickLength As Double
-        Dim dblTickInterval As Double
+        Dim dblScale As Double
+        Dim dblRotation As Double
 
         Dim lngMinimumColumnCellNameLength As Integer
         Dim lngMinimumRowCellNameLength As Integer
@@ -179,10 +179,10 @@ Partial Public Class GridWizardWindow
         End If
 
         'defaults for the generated grid layers
-        dblTickLength = 0
-        ' Generated pages always get a tick length and interval of 0. The interval is also the
+        dblScale = 0
+        ' Generated pages always get a scale and rotation of 0. The rotation is also the
         ' value passed to OverlapsAGRequiredLayers.
-        dblTickInterval = 0
+        dblRotation = 0
 
         If optAGRowIDTypeAlpha.Checked = True Then
             'Eg: if have 156 rows you need AAA1 (where the first two A are the char letters) 
@@ -272,11 +272,11 @@ Partial Public Class GridWizardWindow
                     If chkAGRemoveEmpties.Checked = True Then
                         ' Pages for which OverlapsAGRequiredLayers returns False are not added,
                         ' but they still count as a progress step. The row array order (name, X,
-                        ' Y, width, height, tick length, tick interval) has to match the columns
+                        ' Y, width, height, scale, rotation) has to match the columns
                         ' of DataGridViewGridList.
-                        If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblTickInterval) = True Then
+                        If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblRotation) = True Then
                             'if overlaps the specific layers, then add the grid to the list
-                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                         Else
                             'if not then do not add it to the list (will not plot it) as empties are removed
                             'this code currently does not remove empties that overlap the frame but not the required layers even if makes sense. Eg May have intentionally drawn a custom border for a DRG map legned but kept the outside line still empty so Wizard still creates thaht blank page.
@@ -284,7 +284,7 @@ Partial Public Class GridWizardWindow
                         End If
                     Else
                         'if do not want empties to be removed then just add the page (is empty or not)
-                        DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                        DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                     End If
                     'update the progress bar
                     ProgressBarGridWizard.PerformStep()
@@ -343,9 +343,9 @@ Partial Public Class GridWizardWindow
 
                         'if requested, leave out the pages that do not overlap the required layers
                         If chkAGRemoveEmpties.Checked = True Then
-                            If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblTickInterval) = True Then
+                            If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblRotation) = True Then
                                 'if overlaps the specific layers, then add the grid to the list
-                                DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                                DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                             Else
                                 'if not then do not add it to the list (will not plot it) as empties are removed
                                 'this code currently does not remove empties that overlap the frame but not the required layers even if makes sense. Eg May have intentionally drawn a custom border for a DRG map legned but kept the outside line still empty so Wizard still creates thaht blank page.
@@ -353,7 +353,7 @@ Partial Public Class GridWizardWindow
                             End If
                         Else
                             'if do not want empties to be removed then just add the page (is empty or not)
-                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                         End If
 
                         'update the progress bar

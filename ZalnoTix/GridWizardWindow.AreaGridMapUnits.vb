@@ -7,8 +7,8 @@ Partial Public Class GridWizardWindow
         Dim i As Object
         Dim j As Object
         Dim Seperator As String
-        Dim Page As Double
-        Dim Book As Double
+        Dim CellScale As Double
+        Dim CellRotation As Double
         Dim UgWidth As Double
         Dim UgHeight As Double
         Dim StartingX As Double
@@ -59,10 +59,10 @@ Partial Public Class GridWizardWindow
             UgHeight = Format$(UgHeight, "#,###,##0.00")
         End If
 
-        'set the pageID to anything for  nows
+        'set the scale and rotation to zero for now
         'reset will be the indication so leaving this as zeros is okay
-        Page = 0
-        Book = 0
+        CellScale = 0
+        CellRotation = 0
 
         'set the row Id field
         If optAGRowIDTypeAlpha.Checked = True Then
@@ -148,14 +148,14 @@ Partial Public Class GridWizardWindow
                         'only add if it overlaps with a layer
 
 
-                        If OverlapsAGRequiredLayers(StartingX, StartingY, UgWidth, UgHeight, Book) Then
+                        If OverlapsAGRequiredLayers(StartingX, StartingY, UgWidth, UgHeight, CellRotation) Then
 
                             ' The values must follow the grid's column order: name, X, Y, width,
-                            ' height, page, book.
-                            DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, Page, Book)
+                            ' height, scale, rotation.
+                            DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, CellScale, CellRotation)
                         End If
                     Else
-                        DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, Page, Book)
+                        DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, CellScale, CellRotation)
                     End If
 
                     Me.ProgressBarGridWizard.PerformStep()
@@ -206,11 +206,11 @@ Partial Public Class GridWizardWindow
 
                     If chkAGRemoveEmpties.Checked = True Then
                         'only add if it overlaps with a layer
-                        If OverlapsAGRequiredLayers(StartingX, StartingY, UgWidth, UgHeight, Book) Then
-                            DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, Page, Book)
+                        If OverlapsAGRequiredLayers(StartingX, StartingY, UgWidth, UgHeight, CellRotation) Then
+                            DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, CellScale, CellRotation)
                         End If
                     Else
-                        DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, Page, Book)
+                        DataGridViewGridList.Rows.Add(CellName, StartingX, StartingY, UgWidth, UgHeight, CellScale, CellRotation)
                     End If
                     Me.ProgressBarGridWizard.PerformStep()
                 Next j

@@ -36,7 +36,7 @@ Partial Public Class GridWizardWindow
         Dim nWidth As Double
         Dim nHeight As Double
         Dim sNName As String
-        Dim nMinX, nMinY, nXMax, nYMax, nExpand, nAngle As Double
+        Dim nRotation, nScale, nXMax, nYMax, nExpand, nAngle As Double
         Dim nWest, nSouth, nEast, nNorth As Double
         Dim nFirst As Boolean
         Dim nField As Integer
@@ -132,8 +132,8 @@ Partial Public Class GridWizardWindow
         pTabeSort.Sort(Nothing)
 
         pDDFeatureCursor = pTabeSort.Rows
-        nMinY = 0
-        nMinX = 0
+        nScale = 0
+        nRotation = 0
 
         pGeoDataset = pDDFeatureClass
         pFCSpatialRef = pGeoDataset.SpatialReference
@@ -233,8 +233,8 @@ Partial Public Class GridWizardWindow
                             nHeight = Format(nHeight, "#,###,##0.0000")
                         End If
 
-                        ' The last two columns are nMinY and nMinX, which are always 0 here.
-                        DataGridViewGridList.Rows.Add(sNName, nWest, nSouth, nWidth, nHeight, nMinY, nMinX)
+                        ' The last two columns are nScale and nRotation, which are always 0 here.
+                        DataGridViewGridList.Rows.Add(sNName, nWest, nSouth, nWidth, nHeight, nScale, nRotation)
                     End If
 
                     pEnv = pGeom.Envelope.Envelope
@@ -279,7 +279,7 @@ Partial Public Class GridWizardWindow
                             nHeight = Format(nHeight, "#,###,##0.0000")
                         End If
 
-                        DataGridViewGridList.Rows.Add(sNName, nWest, nSouth, nWidth, nHeight, nMinY, nMinX)
+                        DataGridViewGridList.Rows.Add(sNName, nWest, nSouth, nWidth, nHeight, nScale, nRotation)
                     End If
 
                 End If
@@ -318,7 +318,7 @@ Partial Public Class GridWizardWindow
                         nHeight = Format(nHeight, "#,###,##0.0000")
                     End If
 
-                    DataGridViewGridList.Rows.Add(sNName, nWest, nSouth, nWidth, nHeight, nMinY, nMinX)
+                    DataGridViewGridList.Rows.Add(sNName, nWest, nSouth, nWidth, nHeight, nScale, nRotation)
                 End If
 
             End If

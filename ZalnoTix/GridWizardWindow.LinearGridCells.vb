@@ -318,7 +318,7 @@ Partial Public Class GridWizardWindow
 
     ''' <summary>
     ''' This places axis-aligned cells, passing angle 0. Each next cell is anchored where the line
-    ''' exits the current cell's boundary. The angle column receives dCentralityTotal, which is
+    ''' exits the current cell's boundary. The angle column receives dAngle, which is
     ''' always 0 here.
     ''' </summary>
     Private Sub LGCreatStraightGridsForPolyline(ByVal PolyLine As IPolyline, ByVal CellWidth As Double, ByVal CellHeight As Double, ByVal CellScale As Double, ByVal PathNumber As Integer, Optional ByVal CellName As String = "")
@@ -347,7 +347,7 @@ Partial Public Class GridWizardWindow
 
         Dim TempAngle As Double
 
-        Dim dCentralityTotal As Double
+        Dim dAngle As Double
 
         Dim bInc As Boolean
         Dim bDec As Boolean
@@ -355,8 +355,8 @@ Partial Public Class GridWizardWindow
         Dim bRight As Boolean
 
         ' This stays 0 and is written to the angle column of every straight cell.
-        dCentralityTotal = 0
-        dCentralityTotal = Format(dCentralityTotal, "#,###,##0.00")
+        dAngle = 0
+        dAngle = Format(dAngle, "#,###,##0.00")
 
         MXdoc = m_application.Document
 
@@ -472,7 +472,7 @@ Partial Public Class GridWizardWindow
                     TempX = Format(TempX, "#,###,##0.00")
                     TempY = Format(TempY, "#,###,##0.00")
                 End If
-                DataGridViewGridList.Rows.Add(CellNameString, TempX, TempY, CellWidth, CellHeight, CellScale, dCentralityTotal)
+                DataGridViewGridList.Rows.Add(CellNameString, TempX, TempY, CellWidth, CellHeight, CellScale, dAngle)
 
             End If
 
@@ -626,7 +626,7 @@ Partial Public Class GridWizardWindow
                 TempX = Format(TempX, "#,###,##0.00")
                 TempY = Format(TempY, "#,###,##0.00")
             End If
-            DataGridViewGridList.Rows.Add(CellNameString, TempX, TempY, CellWidth, CellHeight, CellScale, dCentralityTotal)
+            DataGridViewGridList.Rows.Add(CellNameString, TempX, TempY, CellWidth, CellHeight, CellScale, dAngle)
             ' The loop ends when the exit matches the line's end point in X and in Y at 4 decimal
             ' places.
             FirstGrid = False

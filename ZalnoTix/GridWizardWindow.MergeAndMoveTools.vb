@@ -110,7 +110,7 @@ Partial Public Class GridWizardWindow
         Dim pPol As IGeometry
 
         ' The seven slots follow the grid columns 0 to 6: name, origin X, origin Y, width, height
-        ' and the two move values.
+        ' and the scale and rotation.
         Dim values(6) As Object
         Dim row As DataGridViewRow
 
@@ -133,17 +133,17 @@ Partial Public Class GridWizardWindow
         Dim dWidth As Double = pEnv.Width
         Dim dHeight As Double = pEnv.Height
 
-        ' A merged cell starts with no move offsets.
-        Dim dMoveX As Double = 0.0
-        Dim dMoveY As Double = 0.0
+        ' A merged cell starts with no scale and no rotation.
+        Dim dScale As Double = 0.0
+        Dim dRotation As Double = 0.0
 
         values(0) = sName
         values(1) = dOriginX
         values(2) = dOriginY
         values(3) = dWidth
         values(4) = dHeight
-        values(5) = dMoveX
-        values(6) = dMoveY
+        values(5) = dScale
+        values(6) = dRotation
 
         ' These literals must match the items added to CmbMergeAddLocation exactly. Any other text
         ' falls through to the bottom of the list.

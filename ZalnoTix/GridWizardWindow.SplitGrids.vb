@@ -132,9 +132,9 @@ Partial Public Class GridWizardWindow
             dWidth = Format((dWidth), "#,###,##0.00")
             dHeight = Format((dHeight), "#,###,##0.00")
         End If
-        Dim ldirx1, ldiry1 As Double
-        ldirx1 = 0
-        ldiry1 = 0
+        Dim dScale, dRotation As Double
+        dScale = 0
+        dRotation = 0
 
         Dim SplitGridID As Long
         Dim SplitGridCellNameLength As Integer
@@ -210,7 +210,7 @@ Partial Public Class GridWizardWindow
                         CurrentPageName = GridFrameName & "_" & CurrentPageName
                     End If
 
-                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, ldirx1, ldiry1}
+                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, dScale, dRotation}
                     If cmbSplitAddLocation.Text = "Top of Grid List" Then
                         ' The index counts the cells already added in row order. For example, with
                         ' 3 columns the cell at row 2, column 1 goes to index 3, which keeps the
@@ -285,7 +285,7 @@ Partial Public Class GridWizardWindow
                         CurrentPageName = GridFrameName & "_" & CurrentPageName
                     End If
 
-                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, ldirx1, ldiry1}
+                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, dScale, dRotation}
                     If cmbSplitAddLocation.Text = "Top of Grid List" Then
                         ' The index counts cells already added column by column. For example, with
                         ' 2 rows the cell at column 2, row 1 goes to index 2.
