@@ -235,8 +235,8 @@ Partial Public Class GridWizardWindow
                 pPtColl = geometry
 
 
-                Dim blnAddThisFeature As Boolean
-                blnAddThisFeature = False
+                Dim blnSkipThisFeature As Boolean
+                blnSkipThisFeature = False
                 'sometimes there is a line with only one point in the geometry and it messes up - eg obviously need at least two points for a line, and for a two point line, the two
                 'points need to be different (multipart to single part lines have this property
                 'this avoids debug errors on missing parts, and stops the tool and clear the points when these things happen
@@ -244,17 +244,17 @@ Partial Public Class GridWizardWindow
                 'when the multipart polyline is stacked in 3dp)
                 If pPtColl.PointCount <= 1 Then
                     ' True here means skip: fewer than two vertices cannot form a path.
-                    blnAddThisFeature = True
+                    blnSkipThisFeature = True
                 End If
 
                 If pPtColl.PointCount = 2 Then
                     ' A two-point line with identical ends has zero length and is skipped as well.
                     If (pPtColl.Point(0).X = pPtColl.Point(1).X) And (pPtColl.Point(0).Y = pPtColl.Point(1).Y) Then
-                        blnAddThisFeature = True
+                        blnSkipThisFeature = True
                     End If
                 End If
 
-                If blnAddThisFeature = False Then
+                If blnSkipThisFeature = False Then
 
 
                 Dim dX, dY As Double
