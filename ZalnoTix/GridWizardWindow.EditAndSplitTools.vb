@@ -51,11 +51,11 @@ Partial Public Class GridWizardWindow
     Private Sub ButtonEditExtentRect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEditExtentRect.Click
 
         Dim oCmdItem As ICommandItem
-        Dim uidNewZoomInTool As IUID = New UIDClass
-        uidNewZoomInTool.Value = "{F062E438-594D-4884-9493-6F9BC48540EE}"
+        Dim uidGridWizardTool As IUID = New UIDClass
+        uidGridWizardTool.Value = "{F062E438-594D-4884-9493-6F9BC48540EE}"
         ' If no command with this UID is found, the current tool stays as it was. The
         ' active-mouse-tool flag below is still set.
-        oCmdItem = m_application.Document.CommandBars.Find(uidNewZoomInTool, False, False)
+        oCmdItem = m_application.Document.CommandBars.Find(uidGridWizardTool, False, False)
         If Not oCmdItem Is Nothing Then
             m_application.CurrentTool = oCmdItem
         End If
