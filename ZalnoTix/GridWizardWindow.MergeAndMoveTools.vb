@@ -105,7 +105,7 @@ Partial Public Class GridWizardWindow
         ' Requires at least one selected row, since SelectedRows(0) throws on an empty selection.
         ' The index is read before any insert, so it still points at that row for the Before and
         ' After choices.
-        Dim pAreaKey As Object = DataGridViewGridList.Rows.IndexOf(DataGridViewGridList.SelectedRows(0))
+        Dim iSelectedIndex As Object = DataGridViewGridList.Rows.IndexOf(DataGridViewGridList.SelectedRows(0))
         Dim pEnv As IEnvelope = New EnvelopeClass
         Dim pPol As IGeometry
 
@@ -158,7 +158,7 @@ Partial Public Class GridWizardWindow
                 DataGridViewGridList.Rows.Add(values)
             Else
 
-                DataGridViewGridList.Rows.Insert(pAreaKey, values)
+                DataGridViewGridList.Rows.Insert(iSelectedIndex, values)
 
             End If
 
@@ -169,7 +169,7 @@ Partial Public Class GridWizardWindow
             Else
                 ' The new row goes just after the row captured above, because existing rows shift
                 ' down.
-                DataGridViewGridList.Rows.Insert(pAreaKey + 1, values)
+                DataGridViewGridList.Rows.Insert(iSelectedIndex + 1, values)
             End If
 
         Else
