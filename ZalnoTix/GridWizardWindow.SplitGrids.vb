@@ -136,24 +136,24 @@ Partial Public Class GridWizardWindow
         dScale = 0
         dRotation = 0
 
-        Dim SplitGridID As Long
+        Dim SplitGridIDBase As Long
         Dim SplitGridCellNameLength As Integer
         Dim SplitGridColIDNameLength As Integer
         If optSplitRowIDTypeAlpha.Checked = True Then
-            SplitGridID = 26
+            SplitGridIDBase = 26
         Else
-            SplitGridID = 10
+            SplitGridIDBase = 10
         End If
         ' Passes the highest row number to be labelled and the base. The number is rows + start -
         ' 1, so 4 rows starting at 7 gives 10; the base is 26 for lettered rows, else 10.
-        ' SplitGridID is reused for the columns below.
-        SplitGridCellNameLength = CalculateGridMinimumCellNameLength((RowCount + (CDbl(txtSplitStartingRowNumber.Text)) - 1), SplitGridID)
+        ' SplitGridIDBase is reused for the columns below.
+        SplitGridCellNameLength = CalculateGridMinimumCellNameLength((RowCount + (CDbl(txtSplitStartingRowNumber.Text)) - 1), SplitGridIDBase)
         If optSplitColIDTypeAlpha.Checked = True Then
-            SplitGridID = 26
+            SplitGridIDBase = 26
         Else
-            SplitGridID = 10
+            SplitGridIDBase = 10
         End If
-        SplitGridColIDNameLength = CalculateGridMinimumCellNameLength((ColumnCount + (CDbl(txtSplitStartingColumnNumber.Text)) - 1), SplitGridID)
+        SplitGridColIDNameLength = CalculateGridMinimumCellNameLength((ColumnCount + (CDbl(txtSplitStartingColumnNumber.Text)) - 1), SplitGridIDBase)
         Dim CurrentPageName As String
 
 
