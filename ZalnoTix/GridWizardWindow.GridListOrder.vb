@@ -226,7 +226,7 @@ Partial Public Class GridWizardWindow
         Dim pRowIndex As Object
         Dim pSelectedGridsIndex As New Generic.List(Of Int32)
         ' Captured before the move, since the current row's index changes as rows are moved.
-        Dim CurrentCellIndexPt1 As Object = DataGridViewGridList.CurrentRow.Index
+        Dim CurrentRowIndex As Object = DataGridViewGridList.CurrentRow.Index
         Dim pNumSelected As Object = DataGridViewGridList.SelectedRows.Count
         For Each s_row As DataGridViewRow In DataGridViewGridList.SelectedRows 'fill a temporary array with the indexes of all selected rows
             pRowIndex = s_row.Index
@@ -254,8 +254,8 @@ Partial Public Class GridWizardWindow
             DataGridViewGridList.Rows.Remove(row)
         Next
         ' The current cell follows its row up by one and stays on row 0 if it was already there.
-        If CurrentCellIndexPt1 > 0 Then
-            DataGridViewGridList.CurrentCell = DataGridViewGridList(0, CurrentCellIndexPt1 - 1)
+        If CurrentRowIndex > 0 Then
+            DataGridViewGridList.CurrentCell = DataGridViewGridList(0, CurrentRowIndex - 1)
         Else
             DataGridViewGridList.CurrentCell = DataGridViewGridList(0, 0)
         End If
@@ -273,7 +273,7 @@ Partial Public Class GridWizardWindow
     Private Sub ButtonDownOne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDownOne.Click
         Dim pRowIndex As Object
         Dim pSelectedGridsIndex As New Generic.List(Of Int32)
-        Dim CurrentCellIndexPt1 As Object = DataGridViewGridList.CurrentRow.Index
+        Dim CurrentRowIndex As Object = DataGridViewGridList.CurrentRow.Index
         Dim pNumSelected As Object = DataGridViewGridList.SelectedRows.Count
         For Each s_row As DataGridViewRow In DataGridViewGridList.SelectedRows 'fill a temporary array with the indexes of all selected rows
             pRowIndex = s_row.Index
@@ -301,8 +301,8 @@ Partial Public Class GridWizardWindow
                 DataGridViewGridList.Rows.Insert(pRowIndex + 1, values)
             End If
         Next
-        If CurrentCellIndexPt1 < DataGridViewGridList.RowCount - 1 Then
-            DataGridViewGridList.CurrentCell = DataGridViewGridList(0, CurrentCellIndexPt1 + 1)
+        If CurrentRowIndex < DataGridViewGridList.RowCount - 1 Then
+            DataGridViewGridList.CurrentCell = DataGridViewGridList(0, CurrentRowIndex + 1)
         Else
             DataGridViewGridList.CurrentCell = DataGridViewGridList(0, DataGridViewGridList.RowCount - 1)
         End If
