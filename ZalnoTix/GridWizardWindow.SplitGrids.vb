@@ -72,7 +72,7 @@ Partial Public Class GridWizardWindow
                 x2 = CDbl(x1 + (iColumn - 1) * dWidth)
                 y2 = CDbl(y1 + (iRow - 1) * dHeight)
 
-                Dim CurrentGridPolygon As IGeometry = CreateRectFromOriginAndSize(CDbl(x2), CDbl(y2), dWidth, dHeight, 0)
+                Dim CurrentGridPolygon As IGeometry = CreateRectFromOriginAndSize(x2, y2, dWidth, dHeight, 0)
 
                 ' Grid values are in map units, so on the layout view they must be converted to
                 ' page units or the outlines land in the wrong place.
@@ -132,28 +132,28 @@ Partial Public Class GridWizardWindow
             dWidth = Format((dWidth), "#,###,##0.00")
             dHeight = Format((dHeight), "#,###,##0.00")
         End If
-        Dim ldirx1, ldiry1 As Double
-        ldirx1 = 0
-        ldiry1 = 0
+        Dim dScale, dRotation As Double
+        dScale = 0
+        dRotation = 0
 
-        Dim SplitGridID As Long
+        Dim SplitGridIDBase As Long
         Dim SplitGridCellNameLength As Integer
         Dim SplitGridColIDNameLength As Integer
         If optSplitRowIDTypeAlpha.Checked = True Then
-            SplitGridID = 26
+            SplitGridIDBase = 26
         Else
-            SplitGridID = 10
+            SplitGridIDBase = 10
         End If
         ' Passes the highest row number to be labelled and the base. The number is rows + start -
         ' 1, so 4 rows starting at 7 gives 10; the base is 26 for lettered rows, else 10.
-        ' SplitGridID is reused for the columns below.
-        SplitGridCellNameLength = CalculateGridMinimumCellNameLength((RowCount + (CDbl(txtSplitStartingRowNumber.Text)) - 1), SplitGridID)
+        ' SplitGridIDBase is reused for the columns below.
+        SplitGridCellNameLength = CalculateGridMinimumCellNameLength((RowCount + (CDbl(txtSplitStartingRowNumber.Text)) - 1), SplitGridIDBase)
         If optSplitColIDTypeAlpha.Checked = True Then
-            SplitGridID = 26
+            SplitGridIDBase = 26
         Else
-            SplitGridID = 10
+            SplitGridIDBase = 10
         End If
-        SplitGridColIDNameLength = CalculateGridMinimumCellNameLength((ColumnCount + (CDbl(txtSplitStartingColumnNumber.Text)) - 1), SplitGridID)
+        SplitGridColIDNameLength = CalculateGridMinimumCellNameLength((ColumnCount + (CDbl(txtSplitStartingColumnNumber.Text)) - 1), SplitGridIDBase)
         Dim CurrentPageName As String
 
 
@@ -196,10 +196,10 @@ Partial Public Class GridWizardWindow
                     End If
 
                     If chkSplitAddPageNames.Checked Then
-                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), CInt(SplitGridCellNameLength), CInt(SplitGridColIDNameLength),
+                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), SplitGridCellNameLength, SplitGridColIDNameLength,
                                                                 CInt(txtSplitStartingRowNumber.Text), CInt(txtSplitStartingColumnNumber.Text),
-                                                                CBool(optSplitRowIDTypeAlpha.Checked), CBool(optSplitColIDTypeAlpha.Checked), "",
-                                                                CBool(OptSplitGridIdOrderRow.Checked))
+                                                                optSplitRowIDTypeAlpha.Checked, optSplitColIDTypeAlpha.Checked, "",
+                                                                OptSplitGridIdOrderRow.Checked)
                     Else
                         CurrentPageName = ("")
                     End If
@@ -210,7 +210,7 @@ Partial Public Class GridWizardWindow
                         CurrentPageName = GridFrameName & "_" & CurrentPageName
                     End If
 
-                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, ldirx1, ldiry1}
+                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, dScale, dRotation}
                     If cmbSplitAddLocation.Text = "Top of Grid List" Then
                         ' The index counts the cells already added in row order. For example, with
                         ' 3 columns the cell at row 2, column 1 goes to index 3, which keeps the
@@ -273,10 +273,10 @@ Partial Public Class GridWizardWindow
                     End If
 
                     If chkSplitAddPageNames.Checked Then
-                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), CInt(SplitGridCellNameLength), CInt(SplitGridColIDNameLength),
+                        CurrentPageName = CalculateGridCellName(CLng(iRow), CLng(iColumn), SplitGridCellNameLength, SplitGridColIDNameLength,
                                                                 CInt(txtSplitStartingRowNumber.Text), CInt(txtSplitStartingColumnNumber.Text),
-                                                                CBool(optSplitRowIDTypeAlpha.Checked), CBool(optSplitColIDTypeAlpha.Checked), "",
-                                                                CBool(OptSplitGridIdOrderRow.Checked))
+                                                                optSplitRowIDTypeAlpha.Checked, optSplitColIDTypeAlpha.Checked, "",
+                                                                OptSplitGridIdOrderRow.Checked)
                     Else
                         CurrentPageName = ("")
                     End If
@@ -285,7 +285,7 @@ Partial Public Class GridWizardWindow
                         CurrentPageName = GridFrameName & "_" & CurrentPageName
                     End If
 
-                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, ldirx1, ldiry1}
+                    Dim rowNew() As Object = New Object() {CurrentPageName, x2, y2, dWidth, dHeight, dScale, dRotation}
                     If cmbSplitAddLocation.Text = "Top of Grid List" Then
                         ' The index counts cells already added column by column. For example, with
                         ' 2 rows the cell at column 2, row 1 goes to index 2.

@@ -105,12 +105,12 @@ Partial Public Class GridWizardWindow
         ' Requires at least one selected row, since SelectedRows(0) throws on an empty selection.
         ' The index is read before any insert, so it still points at that row for the Before and
         ' After choices.
-        Dim pAreaKey As Object = DataGridViewGridList.Rows.IndexOf(DataGridViewGridList.SelectedRows(0))
+        Dim iSelectedIndex As Object = DataGridViewGridList.Rows.IndexOf(DataGridViewGridList.SelectedRows(0))
         Dim pEnv As IEnvelope = New EnvelopeClass
         Dim pPol As IGeometry
 
         ' The seven slots follow the grid columns 0 to 6: name, origin X, origin Y, width, height
-        ' and the two move values.
+        ' and the scale and rotation.
         Dim values(6) As Object
         Dim row As DataGridViewRow
 
@@ -128,22 +128,22 @@ Partial Public Class GridWizardWindow
         Next row
 
         Dim sName As String = txtMergeName.Text
-        Dim dOriginX As Double = CDbl(pEnv.LowerLeft.X)
-        Dim dOriginY As Double = CDbl(pEnv.LowerLeft.Y)
-        Dim dWidth As Double = CDbl(pEnv.Width)
-        Dim dHeight As Double = CDbl(pEnv.Height)
+        Dim dOriginX As Double = pEnv.LowerLeft.X
+        Dim dOriginY As Double = pEnv.LowerLeft.Y
+        Dim dWidth As Double = pEnv.Width
+        Dim dHeight As Double = pEnv.Height
 
-        ' A merged cell starts with no move offsets.
-        Dim dMoveX As Double = 0.0
-        Dim dMoveY As Double = 0.0
+        ' A merged cell starts with no scale and no rotation.
+        Dim dScale As Double = 0.0
+        Dim dRotation As Double = 0.0
 
         values(0) = sName
         values(1) = dOriginX
         values(2) = dOriginY
         values(3) = dWidth
         values(4) = dHeight
-        values(5) = dMoveX
-        values(6) = dMoveY
+        values(5) = dScale
+        values(6) = dRotation
 
         ' These literals must match the items added to CmbMergeAddLocation exactly. Any other text
         ' falls through to the bottom of the list.
@@ -158,7 +158,7 @@ Partial Public Class GridWizardWindow
                 DataGridViewGridList.Rows.Add(values)
             Else
 
-                DataGridViewGridList.Rows.Insert(pAreaKey, values)
+                DataGridViewGridList.Rows.Insert(iSelectedIndex, values)
 
             End If
 
@@ -169,7 +169,7 @@ Partial Public Class GridWizardWindow
             Else
                 ' The new row goes just after the row captured above, because existing rows shift
                 ' down.
-                DataGridViewGridList.Rows.Insert(pAreaKey + 1, values)
+                DataGridViewGridList.Rows.Insert(iSelectedIndex + 1, values)
             End If
 
         Else
@@ -345,7 +345,7 @@ Partial Public Class GridWizardWindow
         pUID.Value = "{F062E438-594D-4884-9493-6F9BC48540EE}"
 
         Dim pTool As ICommandItem
-        pTool = CType(m_application.Document.CommandBars.Find(pUID, False, False), ICommandItem)
+        pTool = m_application.Document.CommandBars.Find(pUID, False, False)
 
         ' If the command is not found, the current tool stays as it is but the rest of the setup
         ' still runs.

@@ -131,8 +131,8 @@ Partial Public Class GridWizardWindow
         Dim lngSize As Long
         Dim strPageNameBuffer As String
 
-        Dim dblTickLength As Double
-        Dim dblTickInterval As Double
+        Dim dblScale As Double
+        Dim dblRotation As Double
 
         Dim lngMinimumColumnCellNameLength As Integer
         Dim lngMinimumRowCellNameLength As Integer
@@ -179,17 +179,17 @@ Partial Public Class GridWizardWindow
         End If
 
         'defaults for the generated grid layers
-        dblTickLength = 0
-        ' Generated pages always get a tick length and interval of 0. The interval is also the
+        dblScale = 0
+        ' Generated pages always get a scale and rotation of 0. The rotation is also the
         ' value passed to OverlapsAGRequiredLayers.
-        dblTickInterval = 0
+        dblRotation = 0
 
         If optAGRowIDTypeAlpha.Checked = True Then
             'Eg: if have 156 rows you need AAA1 (where the first two A are the char letters) 
-            lngSize = CType(26, Long)
+            lngSize = 26
         Else 'optAGRowIDTypeAlpha.Checked = False Then
             'Eg: if have 1560 rows you need 0001 (ie 4  numbers)
-            lngSize = CType(10, Long)
+            lngSize = 10
         End If
         ' lngSize is the label base: 26 letters or 10 digits. The length is sized for the highest
         ' label, which is the row count plus the starting number minus 1. For example, 12 rows
@@ -198,10 +198,10 @@ Partial Public Class GridWizardWindow
 
         If optAGColIDTypeAlpha.Checked = True Then
             'Eg: if have 156 rows you need AAA1 (where the first two A are the char letters) 
-            lngSize = CType(26, Long)
+            lngSize = 26
         Else 'optAGColIDTypeAlpha.Checked = False Then
             'Eg: if have 1560 rows you need 0001 (ie 4  numbers)
-            lngSize = CType(10, Long)
+            lngSize = 10
         End If
         lngMinimumColumnCellNameLength = General_Functions.CalculateGridMinimumCellNameLength(dblSizeColumns + CType(txtAGStartingColumnNumber.Text, Double) - 1, lngSize)
 
@@ -261,7 +261,7 @@ Partial Public Class GridWizardWindow
                     'the automatic generated grids get a generated alpha-numeric identifying name if requested
                     If Me.chkAGAddPageNames.Checked = True Then
                         'create the page name
-                        strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), CType(optAGRowIDTypeAlpha.Checked, Boolean), CType(optAGColIDTypeAlpha.Checked, Boolean), strSeperator, CType(optAGGridIDOrderRow.Checked, Boolean))
+                        strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), optAGRowIDTypeAlpha.Checked, optAGColIDTypeAlpha.Checked, strSeperator, optAGGridIDOrderRow.Checked)
                     Else
                         ' With naming off, each page still gets an empty string, so the name cell
                         ' is never left null.
@@ -272,11 +272,11 @@ Partial Public Class GridWizardWindow
                     If chkAGRemoveEmpties.Checked = True Then
                         ' Pages for which OverlapsAGRequiredLayers returns False are not added,
                         ' but they still count as a progress step. The row array order (name, X,
-                        ' Y, width, height, tick length, tick interval) has to match the columns
+                        ' Y, width, height, scale, rotation) has to match the columns
                         ' of DataGridViewGridList.
-                        If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblTickInterval) = True Then
+                        If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblRotation) = True Then
                             'if overlaps the specific layers, then add the grid to the list
-                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                         Else
                             'if not then do not add it to the list (will not plot it) as empties are removed
                             'this code currently does not remove empties that overlap the frame but not the required layers even if makes sense. Eg May have intentionally drawn a custom border for a DRG map legned but kept the outside line still empty so Wizard still creates thaht blank page.
@@ -284,7 +284,7 @@ Partial Public Class GridWizardWindow
                         End If
                     Else
                         'if do not want empties to be removed then just add the page (is empty or not)
-                        DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                        DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                     End If
                     'update the progress bar
                     ProgressBarGridWizard.PerformStep()
@@ -336,16 +336,16 @@ Partial Public Class GridWizardWindow
                         'the automatic generated grids get a generated alpha-numeric identifying name if requested
                         If Me.chkAGAddPageNames.Checked = True Then
                             'create the page name
-                            strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), CType(optAGRowIDTypeAlpha.Checked, Boolean), CType(optAGColIDTypeAlpha.Checked, Boolean), strSeperator, CType(optAGGridIDOrderRow.Checked, Boolean))
+                            strPageNameBuffer = General_Functions.CalculateGridCellName(lngRowIndex, lngColumnIndex, lngMinimumRowCellNameLength, lngMinimumColumnCellNameLength, CType(txtAGStartingRowNumber.Text, Integer), CType(txtAGStartingColumnNumber.Text, Integer), optAGRowIDTypeAlpha.Checked, optAGColIDTypeAlpha.Checked, strSeperator, optAGGridIDOrderRow.Checked)
                         Else
                             strPageNameBuffer = ""
                         End If
 
                         'if requested, leave out the pages that do not overlap the required layers
                         If chkAGRemoveEmpties.Checked = True Then
-                            If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblTickInterval) = True Then
+                            If OverlapsAGRequiredLayers(dblX, dblY, dblWidth, dblHeight, dblRotation) = True Then
                                 'if overlaps the specific layers, then add the grid to the list
-                                DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                                DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                             Else
                                 'if not then do not add it to the list (will not plot it) as empties are removed
                                 'this code currently does not remove empties that overlap the frame but not the required layers even if makes sense. Eg May have intentionally drawn a custom border for a DRG map legned but kept the outside line still empty so Wizard still creates thaht blank page.
@@ -353,7 +353,7 @@ Partial Public Class GridWizardWindow
                             End If
                         Else
                             'if do not want empties to be removed then just add the page (is empty or not)
-                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblTickLength, dblTickInterval})
+                            DataGridViewGridList.Rows.Add(New Object() {strPageNameBuffer, dblX, dblY, dblWidth, dblHeight, dblScale, dblRotation})
                         End If
 
                         'update the progress bar
