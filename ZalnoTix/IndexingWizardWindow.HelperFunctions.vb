@@ -156,7 +156,7 @@ Partial Public Class IndexingWizardWindow
         MapIsOnLayout = True
 
         'Check if the user wants to check the index to make sure it is all on the layout
-        If chkMapOnLayout.CheckState = 1 Then 'User wants to make sure everything's on
+        If chkMapOnLayout.CheckState = CheckState.Checked Then 'User wants to make sure everything's on
 
             pDoc = m_application.Document
             pElement = pMapFrame
@@ -226,7 +226,7 @@ Partial Public Class IndexingWizardWindow
 
         SampleSizeReached = False
 
-        If chkSampleOnly.CheckState = 1 Then
+        If chkSampleOnly.CheckState = CheckState.Checked Then
 
             ' Strictly greater: with a sample size of 10 this turns True at the 11th row.
             ' Non-numeric text in txtSampleSize makes CLng throw. m_pIndexTempTable must already
@@ -410,7 +410,7 @@ Partial Public Class IndexingWizardWindow
         pFeatureSelection = pFeatureLayerClone
         pTempPolygonSelectionset = pFeatureSelection.SelectionSet
         bPointsSelection = False
-        If chkSelectedOnly.CheckState = 1 And pTempPolygonSelectionset.Count > 0 Then
+        If chkSelectedOnly.CheckState = CheckState.Checked And pTempPolygonSelectionset.Count > 0 Then
             bPointsSelection = True
         End If
 
@@ -432,7 +432,7 @@ Partial Public Class IndexingWizardWindow
         pSelectionSet = pPolygonLayerSelect.SelectionSet
 
         bPolygonSelection = False
-        If chkSelectedPolygonsOnly.CheckState = 1 And pSelectionSet.Count > 0 Then
+        If chkSelectedPolygonsOnly.CheckState = CheckState.Checked And pSelectionSet.Count > 0 Then
             bPolygonSelection = True
         End If
 

@@ -31,14 +31,14 @@ Partial Public Class IndexingWizardWindow
 	Private Sub ButtonFinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFinish.Click
 		
 		'Check to see if valid
-		If chkIndexPolygonLayer.CheckState = 1 Then
+		If chkIndexPolygonLayer.CheckState = CheckState.Checked Then
 			If cmbPolygonLayer.Text = "<None>" Then
 				MsgBox("Polygon layer has not been selected on the Indexing Boundaries tab!", MsgBoxStyle.Critical)
 				Exit Sub
 			End If
 		End If
 		
-		If chkSampleOnly.CheckState = 1 Then
+		If chkSampleOnly.CheckState = CheckState.Checked Then
 			If (IsNumeric(txtSampleSize.Text) = False) Then
 				MsgBox("Invalid Sample Size!", MsgBoxStyle.Critical)
 				Exit Sub
@@ -52,7 +52,7 @@ Partial Public Class IndexingWizardWindow
 		End If
 		
 		' Double indexing means both page boundaries and a polygon layer are used.
-		If chkIndexBoundary.CheckState = 1 And chkIndexPolygonLayer.CheckState = 1 Then
+		If chkIndexBoundary.CheckState = CheckState.Checked And chkIndexPolygonLayer.CheckState = CheckState.Checked Then
 			m_bIsDoubleIndexing = True
 		Else
 			m_bIsDoubleIndexing = False
@@ -198,8 +198,8 @@ Partial Public Class IndexingWizardWindow
 						Call ShowProgress("Done", True)
 					End If
 					
-					If chkIndexBoundary.CheckState = 1 Then 'PERIMETER Options...
-						If chkIndexSeries.CheckState = 1 Then 'Index Series Pages...
+					If chkIndexBoundary.CheckState = CheckState.Checked Then 'PERIMETER Options...
+						If chkIndexSeries.CheckState = CheckState.Checked Then 'Index Series Pages...
 							' With series indexing, every page of the template is indexed;
 							' otherwise the layout is indexed in one pass.
 							sSERIESPage = m_pBookLayoutManager.TemplatePageCount(sTempKey)
@@ -219,8 +219,8 @@ Partial Public Class IndexingWizardWindow
 			Next 
 		Else
 			
-			If chkIndexBoundary.CheckState = 1 Then 'PERIMETER Options...
-				If chkIndexSeries.CheckState = 1 Then 'Index Series Pages...
+			If chkIndexBoundary.CheckState = CheckState.Checked Then 'PERIMETER Options...
+				If chkIndexSeries.CheckState = CheckState.Checked Then 'Index Series Pages...
 					' Only a SeriesLayout has series pages; other layout types are indexed once.
 					If m_sActiveType = "SeriesLayout" Then
 						sSERIESPage = m_pSeriesLayoutManager.TemplatePageCount(m_sActiveKey)
@@ -245,7 +245,7 @@ Partial Public Class IndexingWizardWindow
         Call ShowProgress("Done", True)
 
         Dim pCursor As ICursor
-		If chkSortIndex.CheckState = 1 Then
+		If chkSortIndex.CheckState = CheckState.Checked Then
             Call ShowProgress(" Sorting results (Please be patient. This can take a while)...", False)
 
 			Dim pSorter As ITableSort
@@ -275,7 +275,7 @@ Partial Public Class IndexingWizardWindow
 			Next iCount
 			pSorter.QueryFilter = pQueryFilter
 			
-			If Me.chkNumberAwareSorting.CheckState = 1 Then
+			If Me.chkNumberAwareSorting.CheckState = CheckState.Checked Then
 				Dim pCallBack As ITableSortCallBack
 				' The number-aware comparer replaces the default text order.
 				pCallBack = New clsTableSortNumberAware
@@ -315,7 +315,7 @@ Partial Public Class IndexingWizardWindow
 		pRow = pCursor.NextRow
 		iTmp = 0
 		
-		If chkRemoveDuplicates.CheckState = 1 Then
+		If chkRemoveDuplicates.CheckState = CheckState.Checked Then
             Call ShowProgress(" Removing duplicates and storing results in output file...", False)
 		Else
             Call ShowProgress(" Storing results in output file...", False)
@@ -362,7 +362,7 @@ Partial Public Class IndexingWizardWindow
 			' dropped; the sort step (or the table's own search order when unsorted) decides which
 			' repeats end up adjacent. The comparison ignores case.
 			If StrComp(sRowString, sRowStringLast, vbTextCompare) = 0 Then
-				If chkRemoveDuplicates.CheckState = 1 Then
+				If chkRemoveDuplicates.CheckState = CheckState.Checked Then
 					'Don't write the data row to the output file
 					pRowBuffer = Nothing
 				Else
@@ -541,7 +541,7 @@ Partial Public Class IndexingWizardWindow
             Exit Sub
         End If
 		
-		If chkShowDataFrames.CheckState = 1 Then
+		If chkShowDataFrames.CheckState = CheckState.Checked Then
 			For n = 1 To oNodeCollection.Count
 				oNodeTemplate = oNodeCollection.Item(n)
 				' Image indexes up to 8 are the book (6), series (7) and section template (8)
@@ -650,7 +650,7 @@ Partial Public Class IndexingWizardWindow
         If Me.m_pTOCLayoutsManager.ActiveKey <> m_sActiveKey Then
             Call Me.m_pTOCLayoutsManager.SetCurrent(m_sActiveKey)
             Call Me.m_pTOCLayoutsManager.Activate()
-            If Me.chkShowDataFrames.CheckState = 1 Then
+            If Me.chkShowDataFrames.CheckState = CheckState.Checked Then
                 ' " (Active)" is added only when data frames are shown and the active layout had
                 ' to be restored.
                 Me.tvwLayouts.Nodes.Find(m_sActiveKey, True)(0).Text = Me.tvwLayouts.Nodes.Find(m_sActiveKey, True)(0).Text & " (Active)"
