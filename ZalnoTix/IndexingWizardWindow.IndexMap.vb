@@ -62,20 +62,14 @@ Partial Public Class IndexingWizardWindow
         'find out if any indexing layers are visible
 
         pLayers = MakeNodeCollection(tvwLayers.Nodes)
-        Dim vbTmpVar As Object = 1
-        Dim vbTmpVar2 As Object = pLayers.Count
-        For nLayer = vbTmpVar To vbTmpVar2
+        For nLayer = 1 To pLayers.Count
 
             ' Only tree nodes with image index 13 count as layers to index. Every loop below
             ' repeats this test, so change them all together or this pre-scan will disagree with
             ' the work loops.
             If pLayers.Item(nLayer).ImageIndex = 13 Then
                 pLayer = General_Functions.FindFeatureLayer(pLayers.Item(nLayer).Text, pMap)
-                Dim vb6CheckTmpVar1 As Boolean = pLayer Is Nothing
-                ' This stands in for a short-circuit test, so Valid is only read when a layer was
-                ' found by name.
-                If Not vb6CheckTmpVar1 Then vb6CheckTmpVar1 = Not pLayer.Valid
-                If Not vb6CheckTmpVar1 Then
+                If pLayer IsNot Nothing AndAlso pLayer.Valid Then
                     If chkVisibleOnly.CheckState = System.Windows.Forms.CheckState.Checked Then
                         If pLayer.Visible = True Then
                             'found a visible layer
@@ -106,9 +100,7 @@ Partial Public Class IndexingWizardWindow
         ' Only the first visible index grid is used. pIndexGrid is assigned only when bIndexLayers
         ' becomes True, and the grid branch below reads it only in that case.
         If chkIndexGrid.CheckState = System.Windows.Forms.CheckState.Checked AndAlso pMapGrids.MapGridCount > 0 Then
-            Dim vbTmpVar3 As Object = 0
-            Dim vbTmpVar4 As Object = pMapGrids.MapGridCount - 1
-            For i = vbTmpVar3 To vbTmpVar4
+            For i = 0 To pMapGrids.MapGridCount - 1
                 pMapGrid = pMapGrids.MapGrid(i)
                 If TypeOf pMapGrid Is IIndexGrid Then
                     'found index grid; is it visible?
@@ -134,12 +126,8 @@ Partial Public Class IndexingWizardWindow
         If chkIndexBoundary.CheckState = System.Windows.Forms.CheckState.Checked Then
             'draw boundaries
             If bIndexLayers Then
-                Dim vbTmpVar5 As Object = 0
-                Dim vbTmpVar6 As Object = pIndexGrid.RowCount - 1
-                For intRow = vbTmpVar5 To vbTmpVar6
-                    Dim vbTmpVar7 As Object = 0
-                    Dim vbTmpVar8 As Object = pIndexGrid.ColumnCount - 1
-                    For intCol = vbTmpVar7 To vbTmpVar8
+                For intRow = 0 To pIndexGrid.RowCount - 1
+                    For intCol = 0 To pIndexGrid.ColumnCount - 1
 
                         'show which cell is being processed
                         ShowProgress(pIndexGrid.XLabel(intCol) & pIndexGrid.YLabel(intRow) & ".", False)
@@ -172,9 +160,7 @@ Partial Public Class IndexingWizardWindow
 
                                 If pLayers.Item(nLayer).ImageIndex = 13 Then
                                     pLayer = General_Functions.FindFeatureLayer(pLayers.Item(nLayer).Text, pMap)
-                                    Dim vb6CheckTmpVar2 As Boolean = pLayer Is Nothing
-                                    If Not vb6CheckTmpVar2 Then vb6CheckTmpVar2 = Not pLayer.Valid
-                                    If Not vb6CheckTmpVar2 Then
+                                    If pLayer IsNot Nothing AndAlso pLayer.Valid Then
                                         If chkVisibleOnly.CheckState = System.Windows.Forms.CheckState.Checked Then
                                             If pLayer.Visible = True Then
                                                 'found a visible layer
@@ -202,9 +188,7 @@ Partial Public Class IndexingWizardWindow
 
                                 If pLayers.Item(nLayer).ImageIndex = 13 Then
                                     pLayer = General_Functions.FindFeatureLayer(pLayers.Item(nLayer).Text, pMap)
-                                    Dim vb6CheckTmpVar3 As Boolean = pLayer Is Nothing
-                                    If Not vb6CheckTmpVar3 Then vb6CheckTmpVar3 = Not pLayer.Valid
-                                    If Not vb6CheckTmpVar3 Then
+                                    If pLayer IsNot Nothing AndAlso pLayer.Valid Then
                                         If chkVisibleOnly.CheckState = System.Windows.Forms.CheckState.Checked Then
                                             If pLayer.Visible = True Then
                                                 'found a visible layer
@@ -249,9 +233,7 @@ Partial Public Class IndexingWizardWindow
 
                         If pLayers.Item(nLayer).ImageIndex = 13 Then
                             pLayer = General_Functions.FindFeatureLayer(pLayers.Item(nLayer).Text, pMap)
-                            Dim vb6CheckTmpVar4 As Boolean = pLayer Is Nothing
-                            If Not vb6CheckTmpVar4 Then vb6CheckTmpVar4 = Not pLayer.Valid
-                            If Not vb6CheckTmpVar4 Then
+                            If pLayer IsNot Nothing AndAlso pLayer.Valid Then
                                 If chkVisibleOnly.CheckState = System.Windows.Forms.CheckState.Checked Then
                                     If pLayer.Visible = True Then
                                         'found a visible layer
@@ -277,9 +259,7 @@ Partial Public Class IndexingWizardWindow
                         If pLayers.Item(nLayer).ImageIndex = 13 Then
 
                             pLayer = General_Functions.FindFeatureLayer(pLayers.Item(nLayer).Text, pMap)
-                            Dim vb6CheckTmpVar5 As Boolean = pLayer Is Nothing
-                            If Not vb6CheckTmpVar5 Then vb6CheckTmpVar5 = Not pLayer.Valid
-                            If Not vb6CheckTmpVar5 Then
+                            If pLayer IsNot Nothing AndAlso pLayer.Valid Then
                                 If chkVisibleOnly.CheckState = System.Windows.Forms.CheckState.Checked Then
                                     If pLayer.Visible = True Then
                                         'found a visible layer
@@ -341,14 +321,10 @@ Partial Public Class IndexingWizardWindow
             ' Each polygon is indexed once per qualifying layer, so the progress text is repeated
             ' for every layer.
             While (Not pFeature Is Nothing)
-                Dim vbTmpVar9 As Object = 1
-                Dim vbTmpVar10 As Object = pLayers.Count
-                For nLayer = vbTmpVar9 To vbTmpVar10
+                For nLayer = 1 To pLayers.Count
                     If pLayers.Item(nLayer).ImageIndex = 13 Then
                         pLayer = General_Functions.FindFeatureLayer(pLayers.Item(nLayer).Text, pMap)
-                        Dim vb6CheckTmpVar6 As Boolean = pLayer Is Nothing
-                        If Not vb6CheckTmpVar6 Then vb6CheckTmpVar6 = Not pLayer.Valid
-                        If Not vb6CheckTmpVar6 Then
+                        If pLayer IsNot Nothing AndAlso pLayer.Valid Then
                             If chkVisibleOnly.CheckState = System.Windows.Forms.CheckState.Checked Then
                                 If pLayer.Visible = True Then
                                     ShowProgress(" Indexing features in polygon " & pFeature.OID & " of " & m_pPolygonLayer.Name & "...", True)
