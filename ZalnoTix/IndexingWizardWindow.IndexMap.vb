@@ -26,7 +26,7 @@ Partial Public Class IndexingWizardWindow
         Dim pScreenDisplay As IDisplay
         Dim i As Integer
 
-        Dim bIndexLayers As Boolean
+        Dim bIndexGridVisible As Boolean
 
         Dim pLayers As Collection
 
@@ -39,8 +39,8 @@ Partial Public Class IndexingWizardWindow
         Dim pFeatureClass As IFeatureClass
         Dim pCursor As IFeatureCursor
         Dim pLayer As IFeatureLayer
-        Dim m_pFeatureLayerDef As IFeatureLayerDefinition
-        Dim pFLayer As IFeatureSelection
+        Dim pFeatureLayerDef As IFeatureLayerDefinition
+        Dim pFeatureSelection As IFeatureSelection
         Dim pElementFrameEnvelope As IEnvelope
         Dim pIndexGrid As IIndexGrid
         Dim pMapGrid As IMapGrid
@@ -96,8 +96,8 @@ Partial Public Class IndexingWizardWindow
         pMapGrids = pMapFrame
 
         'first, determine if an index grid is turned on
-        bIndexLayers = False
-        ' Only the first visible index grid is used. pIndexGrid is assigned only when bIndexLayers
+        bIndexGridVisible = False
+        ' Only the first visible index grid is used. pIndexGrid is assigned only when bIndexGridVisible
         ' becomes True, and the grid branch below reads it only in that case.
         If chkIndexGrid.CheckState = System.Windows.Forms.CheckState.Checked AndAlso pMapGrids.MapGridCount > 0 Then
             For i = 0 To pMapGrids.MapGridCount - 1
@@ -106,7 +106,7 @@ Partial Public Class IndexingWizardWindow
                     'found index grid; is it visible?
                     pIndexGrid = pMapGrid
                     If pIndexGrid.Visible = True Then
-                        bIndexLayers = True
+                        bIndexGridVisible = True
                         'found visible grid
                         Exit For
                     End If
@@ -125,7 +125,7 @@ Partial Public Class IndexingWizardWindow
         ' one, the frame's whole extent is indexed with empty labels.
         If chkIndexBoundary.CheckState = System.Windows.Forms.CheckState.Checked Then
             'draw boundaries
-            If bIndexLayers Then
+            If bIndexGridVisible Then
                 For intRow = 0 To pIndexGrid.RowCount - 1
                     For intCol = 0 To pIndexGrid.ColumnCount - 1
 
@@ -284,11 +284,11 @@ Partial Public Class IndexingWizardWindow
                 Exit Sub
             End If
             'draw features in polygon layer
-            m_pFeatureLayerDef = m_pPolygonLayer
+            pFeatureLayerDef = m_pPolygonLayer
             strWhereClause = ""
             ' The layer's definition query is reused as the where clause, so only features the
             ' layer itself shows are searched.
-            strWhereClause = m_pFeatureLayerDef.DefinitionExpression
+            strWhereClause = pFeatureLayerDef.DefinitionExpression
 
             CurFilter = New QueryFilter
             CurFilter.WhereClause = strWhereClause
@@ -297,14 +297,14 @@ Partial Public Class IndexingWizardWindow
             ' definition selection set, then the whole feature class. All three apply the same
             ' where clause.
             If chkSelectedPolygonsOnly.CheckState = System.Windows.Forms.CheckState.Checked Then
-                pFLayer = m_pPolygonLayer
-                pSelectionSet = pFLayer.SelectionSet
+                pFeatureSelection = m_pPolygonLayer
+                pSelectionSet = pFeatureSelection.SelectionSet
                 ' This is a recycling cursor, so each feature object may be reused by the next
                 ' NextFeature call. IndexFeature must finish with pFeature before the loop
                 ' advances.
                 pSelectionSet.Search(CurFilter, True, pCursor)
-            ElseIf m_pFeatureLayerDef.DefinitionSelectionSet IsNot Nothing Then
-                pSelectionSet = m_pFeatureLayerDef.DefinitionSelectionSet
+            ElseIf pFeatureLayerDef.DefinitionSelectionSet IsNot Nothing Then
+                pSelectionSet = pFeatureLayerDef.DefinitionSelectionSet
                 pSelectionSet.Search(CurFilter, True, pCursor)
             Else
                 pFeatureClass = m_pPolygonLayer.FeatureClass
