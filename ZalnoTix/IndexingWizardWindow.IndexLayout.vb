@@ -70,10 +70,10 @@ Partial Public Class IndexingWizardWindow
         Dim vMapPageOffset As Integer
         'First here we just have to get the page that is the start of the section
         If m_bIsMapBook Then
-            pCurrentPageLayoutSectionKey = CType(m_pTOCLayoutsManager.ActiveKey, String)
+            pCurrentPageLayoutSectionKey = m_pTOCLayoutsManager.ActiveKey
             vSectionKey = m_pBookLayoutManager.ParentSectionKey(pCurrentPageLayoutSectionKey)
             vSectionStartPage = 1
-            vSectionStartPage = CType(m_pBookLayoutManager.SectionStartingPageNumber(vSectionKey), Integer)
+            vSectionStartPage = m_pBookLayoutManager.SectionStartingPageNumber(vSectionKey)
 
             vPage = 0
 
@@ -151,9 +151,9 @@ Partial Public Class IndexingWizardWindow
                                     ' Shifts the serial page number by the series' starting page.
                                     ' A StartingPage of 1 leaves it unchanged, and a StartingPage
                                     ' of 5 adds 4.
-                                    vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
+                                    vMapPageOffset = vInSerPage + vStartPage - 1
                                     ' A single page always shows page 1 of a map series.
-                                    pPageFeature = pMapSeriesManager.GetPageFeature(CInt(1))
+                                    pPageFeature = pMapSeriesManager.GetPageFeature(1)
                                     pPageLayers = pMapSeriesManager.IndexLayer
 
                                 Else
@@ -192,7 +192,7 @@ Partial Public Class IndexingWizardWindow
 
                     If Not SampleSizeReached() Then
                         'Set this page as the Default page in the template
-                        m_pBookLayoutManager.SetTemplateDefaultPage(CType(m_pTOCLayoutsManager.ActiveKey, String), vLocPage)
+                        m_pBookLayoutManager.SetTemplateDefaultPage(m_pTOCLayoutsManager.ActiveKey, vLocPage)
                         'In order to avoid code duplication, invoke the command associated with
                         'updating the layout to refresh and update the page layout
                         pUID.Value = "FENDEVEXLayoutsCmds.RefreshLayout"
@@ -232,7 +232,7 @@ Partial Public Class IndexingWizardWindow
                                             pMapSeriesManager.SetMapFrame(pMapFrame)
                                             vIsMapSeries = True
                                             vStartPage = pMapSeriesManager.StartingPage
-                                            vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
+                                            vMapPageOffset = vInSerPage + vStartPage - 1
                                             ' A local page within the series range maps straight
                                             ' to that series page. Pages past it are looked up
                                             ' through the thematic series below.
@@ -296,7 +296,7 @@ Partial Public Class IndexingWizardWindow
 
                 If Not SampleSizeReached() Then
                     'Set this page as the Default page in the template
-                    m_pSeriesLayoutManager.SetTemplateDefaultPage(CType(m_pTOCLayoutsManager.ActiveKey, String), CType(i, Integer))
+                    m_pSeriesLayoutManager.SetTemplateDefaultPage(m_pTOCLayoutsManager.ActiveKey, CType(i, Integer))
                     'In order to avoid code duplication, invoke the command associated with 
                     'updating the layout to refresh and update the page layout
                     pUID.Value = "FENDEVEXLayoutsCmds.RefreshLayout"
@@ -326,7 +326,7 @@ Partial Public Class IndexingWizardWindow
                                     pMapSeriesManager.SetMapFrame(pMapFrame)
                                     vIsMapSeries = True
                                     vStartPage = pMapSeriesManager.StartingPage
-                                    vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
+                                    vMapPageOffset = vInSerPage + vStartPage - 1
                                     If i <= pMapSeriesManager.PageCount Then
                                         pPageFeature = pMapSeriesManager.GetPageFeature(CLng(i))
                                         pPageLayers = pMapSeriesManager.IndexLayer
