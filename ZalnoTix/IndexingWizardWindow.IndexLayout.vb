@@ -49,9 +49,9 @@ Partial Public Class IndexingWizardWindow
         Dim pMaps As IMaps
         Dim pDocument As IMxDocument
         Dim vIsMapSeries As Boolean
-        Dim vPageView As Object
+        Dim vThemePageCount As Object
         Dim vCurrentPage As Object
-        Dim pPageLayers As IFeatureLayer
+        Dim pPageIndexLayer As IFeatureLayer
         Dim pPageFeature As IFeature
         Dim pMapSeriesManager As FENDEVEXMapSeries.FENDEVEXMapSeriesManager
         Dim pPageTemplateKeys As Collection
@@ -154,16 +154,16 @@ Partial Public Class IndexingWizardWindow
                                     vMapPageOffset = vInSerPage + vStartPage - 1
                                     ' A single page always shows page 1 of a map series.
                                     pPageFeature = pMapSeriesManager.GetPageFeature(1)
-                                    pPageLayers = pMapSeriesManager.IndexLayer
+                                    pPageIndexLayer = pMapSeriesManager.IndexLayer
 
                                 Else
                                     ' A series frame that cannot draw pages is still indexed, but
                                     ' with no page feature or index layer.
                                     pPageFeature = Nothing
-                                    pPageLayers = Nothing
+                                    pPageIndexLayer = Nothing
                                 End If
                             End If
-                            IndexMap(pMapFrame, 1, vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
+                            IndexMap(pMapFrame, 1, vMapPageOffset, vIsMapSeries, pPageIndexLayer, pPageFeature)
 
                         End If
                     End If
@@ -238,22 +238,22 @@ Partial Public Class IndexingWizardWindow
                                             ' through the thematic series below.
                                             If vLocPage <= pMapSeriesManager.PageCount Then
                                                 pPageFeature = pMapSeriesManager.GetPageFeature(vLocPage)
-                                                pPageLayers = pMapSeriesManager.IndexLayer
+                                                pPageIndexLayer = pMapSeriesManager.IndexLayer
                                             Else
                                                 ' Unless a thematic page is found below, no page.
                                                 vIsMapSeries = False
                                                 pPageFeature = Nothing
-                                                pPageLayers = Nothing
+                                                pPageIndexLayer = Nothing
 
                                                 'This MapBook starts the new DataFrame pages with 2, continuing. - NAD#1194
                                                 pThemeMgr = New ElveVex.FENDEVEXThematicSeriesManager
                                                 vCurrentPage = vLocPage
                                                 If pThemeMgr.IsThematicSeriesFrame(pMapFrame) Then
                                                     pThemeMgr.SetMapFrame(pMapFrame)
-                                                    vPageView = pThemeMgr.PageCount
-                                                    If vPageView > 1 Then
+                                                    vThemePageCount = pThemeMgr.PageCount
+                                                    If vThemePageCount > 1 Then
                                                         vIsMapSeries = True
-                                                        For k = 1 To vPageView
+                                                        For k = 1 To vThemePageCount
                                                             ' The thematic series repeats the map series pages
                                                             ' once per theme, so whole series lengths are taken
                                                             ' off the local page until it fits. For example,
@@ -266,20 +266,20 @@ Partial Public Class IndexingWizardWindow
                                                             End If
                                                         Next
                                                         pPageFeature = pMapSeriesManager.GetPageFeature(CLng(vCurrentPage))
-                                                        pPageLayers = pMapSeriesManager.IndexLayer
+                                                        pPageIndexLayer = pMapSeriesManager.IndexLayer
                                                     End If
                                                 End If
 
                                             End If
                                         Else
                                             pPageFeature = Nothing
-                                            pPageLayers = Nothing
+                                            pPageIndexLayer = Nothing
                                         End If
                                     End If
 
                                     ' The page argument is the entry's position in the section
                                     ' list, not its local page.
-                                    IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
+                                    IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageIndexLayer, pPageFeature)
                                 End If
 
 
@@ -329,38 +329,38 @@ Partial Public Class IndexingWizardWindow
                                     vMapPageOffset = vInSerPage + vStartPage - 1
                                     If i <= pMapSeriesManager.PageCount Then
                                         pPageFeature = pMapSeriesManager.GetPageFeature(CLng(i))
-                                        pPageLayers = pMapSeriesManager.IndexLayer
+                                        pPageIndexLayer = pMapSeriesManager.IndexLayer
                                     Else
                                         ' Unless a thematic page is found below, no page.
                                         vIsMapSeries = False
                                         pPageFeature = Nothing
-                                        pPageLayers = Nothing
+                                        pPageIndexLayer = Nothing
                                         'This MapBook starts the new DataFrame pages with 2, continuing. - NAD#1194
                                         pThemeMgr = New ElveVex.FENDEVEXThematicSeriesManager
                                         vCurrentPage = i
                                         If pThemeMgr.IsThematicSeriesFrame(pMapFrame) Then
                                             pThemeMgr.SetMapFrame(pMapFrame)
-                                            vPageView = pThemeMgr.PageCount
-                                            If vPageView > 1 Then
+                                            vThemePageCount = pThemeMgr.PageCount
+                                            If vThemePageCount > 1 Then
                                                 vIsMapSeries = True
-                                                For k = 1 To vPageView
+                                                For k = 1 To vThemePageCount
                                                     vCurrentPage = i - (k * pMapSeriesManager.PageCount)
                                                     If vCurrentPage <= pMapSeriesManager.PageCount Then
                                                         Exit For
                                                     End If
                                                 Next
                                                 pPageFeature = pMapSeriesManager.GetPageFeature(CLng(vCurrentPage))
-                                                pPageLayers = pMapSeriesManager.IndexLayer
+                                                pPageIndexLayer = pMapSeriesManager.IndexLayer
                                             End If
                                         End If
                                     End If
                                 Else
                                     pPageFeature = Nothing
-                                    pPageLayers = Nothing
+                                    pPageIndexLayer = Nothing
                                 End If
                             End If
 
-                            IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
+                            IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageIndexLayer, pPageFeature)
 
                         End If
 
