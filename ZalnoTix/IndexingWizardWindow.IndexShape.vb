@@ -12,7 +12,7 @@ Partial Public Class IndexingWizardWindow
         Dim bCantPrint As Boolean = True
         Dim bShowPitWarning As Boolean
 
-        Dim bIntersectIsOk As Boolean
+        Dim bContainsIsOk As Boolean
         Dim bCrossesIsOk As Boolean
         Dim bOverlapsIsOk As Boolean
         Dim bIsLabel As Boolean
@@ -606,20 +606,19 @@ Partial Public Class IndexingWizardWindow
                             pPageFeatureShapeGeometry = pMapSeriesPageFeature.ShapeCopy
                             pPageFeatureShapeGeometry.Project(pSRef)
                             pIndexShapeRelOp = pPageFeatureShapeGeometry
-                            bIntersectIsOk = True
+                            bContainsIsOk = True
                             bCrossesIsOk = True
                             bOverlapsIsOk = True
                             ' If a relational test raises an error, its flag keeps the True set
                             ' just above, so the feature is treated as inside the page. The
                             ' handler is turned off again after the three tests.
                             On Error Resume Next
-                            ' Despite the variable's name, this holds the result of Contains.
-                            bIntersectIsOk = pIndexShapeRelOp.Contains(pIndexedShapeGeometry)
+                            bContainsIsOk = pIndexShapeRelOp.Contains(pIndexedShapeGeometry)
                             bCrossesIsOk = pIndexShapeRelOp.Crosses(pIndexedShapeGeometry)
                             bOverlapsIsOk = pIndexShapeRelOp.Overlaps(pIndexedShapeGeometry)
                             On Error GoTo 0
                             ' Keeps features that the page contains, crosses or overlaps.
-                            If bIntersectIsOk = True Or bCrossesIsOk = True Or bOverlapsIsOk = True Then
+                            If bContainsIsOk = True Or bCrossesIsOk = True Or bOverlapsIsOk = True Then
                             Else
                                 bMapSeriesIsOk = False
                             End If
