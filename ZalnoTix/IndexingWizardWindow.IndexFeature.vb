@@ -41,7 +41,7 @@ Partial Public Class IndexingWizardWindow
         Dim bGoodAnno As Boolean
         Dim bGoodGeometry As Boolean
         Dim nSourceType As Short
-        Dim nExpression As String
+        Dim sExpression As String
         ' The page number is read once into a local and reused for every hit on this page.
         Dim PageNumberHold As Integer
         Dim pNewAreaPoint As IPoint
@@ -275,7 +275,7 @@ Partial Public Class IndexingWizardWindow
                                     sFieldName = lstListingFields.Items.Item(j).ToString()
                                     pPropertySet = m_pFieldProperties.GetProperty(sFieldName)
                                     nSourceType = pPropertySet.GetProperty("SourceType")
-                                    nExpression = pPropertySet.GetProperty("Expression")
+                                    sExpression = pPropertySet.GetProperty("Expression")
                                     If nSourceType = 0 Then
                                         'Normal Annotation - the text is the table value
                                         sAnnoText = Trim(pTextElement.Text)
@@ -283,17 +283,17 @@ Partial Public Class IndexingWizardWindow
                                         If sAnnoText <> "" Then bEmptyRowAll = False
                                     ElseIf nSourceType = 1 Then
                                         'The table value for that field is an expression using the data, not the annotation text
-                                        sAnnoText = m_pExpressionEvaluator.MakeLabel(Nothing, Nothing, nExpression, pMapLayoutInfo)
+                                        sAnnoText = m_pExpressionEvaluator.MakeLabel(Nothing, Nothing, sExpression, pMapLayoutInfo)
                                         sAnnoText = Trim(sAnnoText)
                                         pRowBuffer.Value(pIndexTable.FindField(sFieldName)) = sAnnoText
                                         If sAnnoText <> "" Then bEmptyRowAll = False
                                     ElseIf nSourceType = 2 Then
                                         'The table field is the same for every record - a static
-                                        If m_pExpressionEvaluator.VerifyExpression(pPolygonTable, nExpression) = True Then
+                                        If m_pExpressionEvaluator.VerifyExpression(pPolygonTable, sExpression) = True Then
                                             ' A SourceType 2 expression is evaluated against the
                                             ' page polygon's table and row, so its value is the
                                             ' same for every hit on this page.
-                                            sAnnoText = m_pExpressionEvaluator.MakeLabel(pPolygonTable, pPolygonRow, nExpression, pMapLayoutInfo)
+                                            sAnnoText = m_pExpressionEvaluator.MakeLabel(pPolygonTable, pPolygonRow, sExpression, pMapLayoutInfo)
                                         Else
                                             sAnnoText = ""
                                         End If
@@ -428,7 +428,7 @@ Partial Public Class IndexingWizardWindow
                                     sFieldName = lstListingFields.Items.Item(j).ToString()
                                     pPropertySet = m_pFieldProperties.GetProperty(sFieldName)
                                     nSourceType = pPropertySet.GetProperty("SourceType")
-                                    nExpression = pPropertySet.GetProperty("Expression")
+                                    sExpression = pPropertySet.GetProperty("Expression")
                                     If nSourceType = 0 Then
                                         'Normal Annotation - the text is the table value
                                         sAnnoText = Trim(pTextElement.Text)
@@ -436,14 +436,14 @@ Partial Public Class IndexingWizardWindow
                                         If sAnnoText <> "" Then bEmptyRowAll = False
                                     ElseIf nSourceType = 1 Then
                                         'The table value for that field is an expression using the data, not the annotation text
-                                        sAnnoText = m_pExpressionEvaluator.MakeLabel(Nothing, Nothing, nExpression, pMapLayoutInfo)
+                                        sAnnoText = m_pExpressionEvaluator.MakeLabel(Nothing, Nothing, sExpression, pMapLayoutInfo)
                                         sAnnoText = Trim(sAnnoText)
                                         pRowBuffer.Value(pIndexTable.FindField(sFieldName)) = sAnnoText
                                         If sAnnoText <> "" Then bEmptyRowAll = False
                                     ElseIf nSourceType = 2 Then
                                         'The table field is the same for every record - a static
-                                        If m_pExpressionEvaluator.VerifyExpression(pPolygonTable, nExpression) = True Then
-                                            sAnnoText = m_pExpressionEvaluator.MakeLabel(pPolygonTable, pPolygonRow, nExpression, pMapLayoutInfo)
+                                        If m_pExpressionEvaluator.VerifyExpression(pPolygonTable, sExpression) = True Then
+                                            sAnnoText = m_pExpressionEvaluator.MakeLabel(pPolygonTable, pPolygonRow, sExpression, pMapLayoutInfo)
                                         Else
                                             sAnnoText = ""
                                         End If
@@ -597,7 +597,7 @@ Partial Public Class IndexingWizardWindow
                             sFieldName = lstListingFields.Items.Item(j).ToString()
                             pPropertySet = m_pFieldProperties.GetProperty(sFieldName)
                             nSourceType = pPropertySet.GetProperty("SourceType")
-                            nExpression = pPropertySet.GetProperty("Expression")
+                            sExpression = pPropertySet.GetProperty("Expression")
                             ' sAnnoText is cleared for each field, so an unknown SourceType cannot
                             ' carry the previous field's text forward.
                             sAnnoText = ""
@@ -606,8 +606,8 @@ Partial Public Class IndexingWizardWindow
                                 'Actual value is coming from a table in the file geodatabase
                                 '(either the feature class table or the join table if a join in is on the layer)
                                 '- extract the information from the table
-                                If m_pExpressionEvaluator.VerifyExpression(pTableForFields, nExpression) = True Then
-                                    sAnnoText = m_pExpressionEvaluator.MakeLabel(pTableForFields, pRowForFields, nExpression, pMapLayoutInfo)
+                                If m_pExpressionEvaluator.VerifyExpression(pTableForFields, sExpression) = True Then
+                                    sAnnoText = m_pExpressionEvaluator.MakeLabel(pTableForFields, pRowForFields, sExpression, pMapLayoutInfo)
                                 Else
                                     sAnnoText = ""
                                 End If
@@ -624,7 +624,7 @@ Partial Public Class IndexingWizardWindow
                                 'Annotation
                                 'so we can call - makelabel
                                 '---------------------------------------------------------------------
-                                sAnnoText = m_pExpressionEvaluator.MakeLabel(Nothing, Nothing, nExpression, pMapLayoutInfo)
+                                sAnnoText = m_pExpressionEvaluator.MakeLabel(Nothing, Nothing, sExpression, pMapLayoutInfo)
                                 sAnnoText = Trim(sAnnoText)
                                 pRowBuffer.Value(pIndexTable.FindField(sFieldName)) = sAnnoText
                                 If sAnnoText <> "" Then bEmptyRowAll = False
@@ -632,8 +632,8 @@ Partial Public Class IndexingWizardWindow
                                 '---------------------------------------------------------------------
                                 'The table field is the same for every record - a static
                                 '---------------------------------------------------------------------
-                                If m_pExpressionEvaluator.VerifyExpression(pPolygonTable, nExpression) = True Then
-                                    sAnnoText = m_pExpressionEvaluator.MakeLabel(pPolygonTable, pPolygonRow, nExpression, pMapLayoutInfo)
+                                If m_pExpressionEvaluator.VerifyExpression(pPolygonTable, sExpression) = True Then
+                                    sAnnoText = m_pExpressionEvaluator.MakeLabel(pPolygonTable, pPolygonRow, sExpression, pMapLayoutInfo)
                                 Else
                                     sAnnoText = ""
                                 End If
@@ -699,31 +699,31 @@ FlushInsertCursor:
             Dim pFeatureSelection As IFeatureSelection
             pFeatureSelection = pFeatureLayer
             Dim pSelectionSet As ISelectionSet
-            Dim pRowBufferCursor As IFeatureCursor
+            Dim pFeatureCursor As IFeatureCursor
             pSelectionSet = pFeatureSelection.SelectionSet
             ' The cursor is non-recycling, so each NextFeature returns its own feature object. The
             ' caller keeps the feature as the row for expressions.
-            pSelectionSet.Search(pQueryFilter, False, pRowBufferCursor)
-            SpatialQuery = pRowBufferCursor
+            pSelectionSet.Search(pQueryFilter, False, pFeatureCursor)
+            SpatialQuery = pFeatureCursor
         Else
             'Return all features including deselected ones
             'Consider any definition queries.
             Dim pFeatureLayerDefinition As IFeatureLayerDefinition
             pFeatureLayerDefinition = pFeatureLayer
             Dim pSelectionSet As ISelectionSet
-            Dim pRowBufferCursor As IFeatureCursor
+            Dim pFeatureCursor As IFeatureCursor
             ' When the layer has a definition selection set, the search runs inside that set.
             ' Otherwise it runs on the whole feature class.
             If pFeatureLayerDefinition.DefinitionSelectionSet Is Nothing Then
                 'No join present
-                pRowBufferCursor = FeatureClass.Search(pQueryFilter, False)
+                pFeatureCursor = FeatureClass.Search(pQueryFilter, False)
             Else
                 'join present
                 pSelectionSet = pFeatureLayerDefinition.DefinitionSelectionSet
-                pSelectionSet.Search(pQueryFilter, False, pRowBufferCursor)
+                pSelectionSet.Search(pQueryFilter, False, pFeatureCursor)
             End If
 
-            SpatialQuery = pRowBufferCursor
+            SpatialQuery = pFeatureCursor
         End If
     End Function
 End Class
