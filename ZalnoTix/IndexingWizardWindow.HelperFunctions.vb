@@ -251,7 +251,7 @@ Partial Public Class IndexingWizardWindow
     Private Sub TransformRectFromPageToMapUnits(ByRef pEnv As IEnvelope, ByRef pMapFrame As IMapFrame)
 
         Dim pDisplayTransformation As IDisplayTransformation
-        Dim pScreenDisplay As IDisplayTransformation
+        Dim pMapDisplayTransformation As IDisplayTransformation
         Dim pMxDoc As IMxDocument
         Dim pActiveView As IActiveView
         Dim pMap As IMap
@@ -264,11 +264,11 @@ Partial Public Class IndexingWizardWindow
         pSRActiveView = pMap
 
         pDisplayTransformation = pActiveView.ScreenDisplay.DisplayTransformation()
-        pScreenDisplay = pSRActiveView.ScreenDisplay.DisplayTransformation()
+        pMapDisplayTransformation = pSRActiveView.ScreenDisplay.DisplayTransformation()
 
         'transform the Envelope from a From Page Coordinate System to a To Screen Coordinate System
         pDisplayTransformation.TransformRect(pEnv, Nothing, esriDisplayTransformationEnum.esriTransformPosition + esriDisplayTransformationEnum.esriTransformToDevice)
-        pScreenDisplay.TransformRect(pEnv, Nothing, esriDisplayTransformationEnum.esriTransformPosition + esriDisplayTransformationEnum.esriTransformFromDevice)
+        pMapDisplayTransformation.TransformRect(pEnv, Nothing, esriDisplayTransformationEnum.esriTransformPosition + esriDisplayTransformationEnum.esriTransformFromDevice)
 
     End Sub
 
@@ -376,7 +376,7 @@ Partial Public Class IndexingWizardWindow
         Dim pPolygonFeatureClass As IFeatureClass
         Dim pFeatureIntersectLayer As IFeatureLayer
         Dim pSpatialFilter As ISpatialFilter
-        Dim pTempPolygonSelectionset As ISelectionSet
+        Dim pPointsSelectionSet As ISelectionSet
         Dim bPolygonSelection, bPointsSelection As Boolean
         Dim pSelectionSet As ISelectionSet
         Dim pFeatureSelection As IFeatureSelection
@@ -408,9 +408,9 @@ Partial Public Class IndexingWizardWindow
         pPolygonFeatureClass = pPolygonLayerClone.FeatureClass
 
         pFeatureSelection = pFeatureLayerClone
-        pTempPolygonSelectionset = pFeatureSelection.SelectionSet
+        pPointsSelectionSet = pFeatureSelection.SelectionSet
         bPointsSelection = False
-        If chkSelectedOnly.CheckState = CheckState.Checked And pTempPolygonSelectionset.Count > 0 Then
+        If chkSelectedOnly.CheckState = CheckState.Checked And pPointsSelectionSet.Count > 0 Then
             bPointsSelection = True
         End If
 
