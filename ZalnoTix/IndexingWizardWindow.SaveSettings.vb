@@ -224,33 +224,24 @@ Partial Public Class IndexingWizardWindow
 	End Sub
 
 	Private Sub cmdSortDown_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSortDown.Click
-        Dim sMoveDirection As String
-
 		' Clicks are ignored while the form is still being filled.
 		If m_bInitializing = True Then Exit Sub
 
-        sMoveDirection = "Down"
-        RearrangeSortOrder(sMoveDirection)
+        RearrangeSortOrder("Down")
 
 	End Sub
 
     Private Sub cmdSortUp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSortUp.Click
-        Dim sMoveDirection As String
-
         If m_bInitializing = True Then Exit Sub
 
-        sMoveDirection = "Up"
-        RearrangeSortOrder(sMoveDirection)
+        RearrangeSortOrder("Up")
     End Sub
 	
 	Private Sub cmdUp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdUp.Click
 
-        Dim sMoveDirection As String
-
         If m_bInitializing = True Then Exit Sub
 
-        sMoveDirection = "Up"
-        RearrangeFieldOrder(sMoveDirection)
+        RearrangeFieldOrder("Up")
     End Sub
 
 	Private Sub PopulateLayoutsTreeView()
