@@ -31,7 +31,6 @@ Partial Public Class IndexingWizardWindow
             Kill(sFileName)
         End If
 
-        Dim pTable As ITable
         Dim i As Object
         Dim pField As IField
         Dim pFieldEdit As IFieldEdit
@@ -86,9 +85,7 @@ Partial Public Class IndexingWizardWindow
 
         End If
 
-        pTable = pFWsp.CreateTable(sTableName, pFields, Nothing, Nothing, "")
-
-        CreateDBF = pTable
+        CreateDBF = pFWsp.CreateTable(sTableName, pFields, Nothing, Nothing, "")
 
     End Function
     Private Function GetFileName(ByVal sPath As String) As String

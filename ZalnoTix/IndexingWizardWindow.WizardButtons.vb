@@ -257,7 +257,7 @@ Partial Public Class IndexingWizardWindow
 			
 			bSort = False
 			' Builds the comma-separated field list, for example "NAME,PAGE".
-			For iCount = 0 To CInt(lstSortOrder.Items.Count - 1)
+			For iCount = 0 To lstSortOrder.Items.Count - 1
 				sTemp = lstSortOrder.Items.Item(iCount).ToString
 				If bSort = True Then
 					sSortField = sSortField & "," & sTemp
@@ -267,7 +267,7 @@ Partial Public Class IndexingWizardWindow
 				End If
 			Next iCount
 			pSorter.Fields = sSortField
-			For iCount = 0 To CInt(lstSortOrder.Items.Count - 1)
+			For iCount = 0 To lstSortOrder.Items.Count - 1
 				sTemp = lstSortOrder.Items.Item(iCount).ToString
 				' Every sort field gets the same direction, and sorting ignores case.
 				pSorter.Ascending(sTemp) = OptSortOrderAscending.Checked
