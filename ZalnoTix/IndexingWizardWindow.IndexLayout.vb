@@ -49,9 +49,9 @@ Partial Public Class IndexingWizardWindow
         Dim pMaps As IMaps
         Dim pDocument As IMxDocument
         Dim vIsMapSeries As Boolean
-        Dim vPageView As Object
+        Dim vThemePageCount As Object
         Dim vCurrentPage As Object
-        Dim pPageLayers As IFeatureLayer
+        Dim pPageIndexLayer As IFeatureLayer
         Dim pPageFeature As IFeature
         Dim pMapSeriesManager As FENDEVEXMapSeries.FENDEVEXMapSeriesManager
         Dim pPageTemplateKeys As Collection
@@ -70,10 +70,10 @@ Partial Public Class IndexingWizardWindow
         Dim vMapPageOffset As Integer
         'First here we just have to get the page that is the start of the section
         If m_bIsMapBook Then
-            pCurrentPageLayoutSectionKey = CType(m_pTOCLayoutsManager.ActiveKey, String)
+            pCurrentPageLayoutSectionKey = m_pTOCLayoutsManager.ActiveKey
             vSectionKey = m_pBookLayoutManager.ParentSectionKey(pCurrentPageLayoutSectionKey)
             vSectionStartPage = 1
-            vSectionStartPage = CType(m_pBookLayoutManager.SectionStartingPageNumber(vSectionKey), Integer)
+            vSectionStartPage = m_pBookLayoutManager.SectionStartingPageNumber(vSectionKey)
 
             vPage = 0
 
@@ -151,19 +151,19 @@ Partial Public Class IndexingWizardWindow
                                     ' Shifts the serial page number by the series' starting page.
                                     ' A StartingPage of 1 leaves it unchanged, and a StartingPage
                                     ' of 5 adds 4.
-                                    vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
+                                    vMapPageOffset = vInSerPage + vStartPage - 1
                                     ' A single page always shows page 1 of a map series.
-                                    pPageFeature = pMapSeriesManager.GetPageFeature(CInt(1))
-                                    pPageLayers = pMapSeriesManager.IndexLayer
+                                    pPageFeature = pMapSeriesManager.GetPageFeature(1)
+                                    pPageIndexLayer = pMapSeriesManager.IndexLayer
 
                                 Else
                                     ' A series frame that cannot draw pages is still indexed, but
                                     ' with no page feature or index layer.
                                     pPageFeature = Nothing
-                                    pPageLayers = Nothing
+                                    pPageIndexLayer = Nothing
                                 End If
                             End If
-                            IndexMap(pMapFrame, 1, vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
+                            IndexMap(pMapFrame, 1, vMapPageOffset, vIsMapSeries, pPageIndexLayer, pPageFeature)
 
                         End If
                     End If
@@ -192,7 +192,7 @@ Partial Public Class IndexingWizardWindow
 
                     If Not SampleSizeReached() Then
                         'Set this page as the Default page in the template
-                        m_pBookLayoutManager.SetTemplateDefaultPage(CType(m_pTOCLayoutsManager.ActiveKey, String), vLocPage)
+                        m_pBookLayoutManager.SetTemplateDefaultPage(m_pTOCLayoutsManager.ActiveKey, vLocPage)
                         'In order to avoid code duplication, invoke the command associated with
                         'updating the layout to refresh and update the page layout
                         pUID.Value = "FENDEVEXLayoutsCmds.RefreshLayout"
@@ -232,28 +232,28 @@ Partial Public Class IndexingWizardWindow
                                             pMapSeriesManager.SetMapFrame(pMapFrame)
                                             vIsMapSeries = True
                                             vStartPage = pMapSeriesManager.StartingPage
-                                            vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
+                                            vMapPageOffset = vInSerPage + vStartPage - 1
                                             ' A local page within the series range maps straight
                                             ' to that series page. Pages past it are looked up
                                             ' through the thematic series below.
                                             If vLocPage <= pMapSeriesManager.PageCount Then
                                                 pPageFeature = pMapSeriesManager.GetPageFeature(vLocPage)
-                                                pPageLayers = pMapSeriesManager.IndexLayer
+                                                pPageIndexLayer = pMapSeriesManager.IndexLayer
                                             Else
                                                 ' Unless a thematic page is found below, no page.
                                                 vIsMapSeries = False
                                                 pPageFeature = Nothing
-                                                pPageLayers = Nothing
+                                                pPageIndexLayer = Nothing
 
                                                 'This MapBook starts the new DataFrame pages with 2, continuing. - NAD#1194
                                                 pThemeMgr = New ElveVex.FENDEVEXThematicSeriesManager
                                                 vCurrentPage = vLocPage
                                                 If pThemeMgr.IsThematicSeriesFrame(pMapFrame) Then
                                                     pThemeMgr.SetMapFrame(pMapFrame)
-                                                    vPageView = pThemeMgr.PageCount
-                                                    If vPageView > 1 Then
+                                                    vThemePageCount = pThemeMgr.PageCount
+                                                    If vThemePageCount > 1 Then
                                                         vIsMapSeries = True
-                                                        For k = 1 To vPageView
+                                                        For k = 1 To vThemePageCount
                                                             ' The thematic series repeats the map series pages
                                                             ' once per theme, so whole series lengths are taken
                                                             ' off the local page until it fits. For example,
@@ -266,20 +266,20 @@ Partial Public Class IndexingWizardWindow
                                                             End If
                                                         Next
                                                         pPageFeature = pMapSeriesManager.GetPageFeature(CLng(vCurrentPage))
-                                                        pPageLayers = pMapSeriesManager.IndexLayer
+                                                        pPageIndexLayer = pMapSeriesManager.IndexLayer
                                                     End If
                                                 End If
 
                                             End If
                                         Else
                                             pPageFeature = Nothing
-                                            pPageLayers = Nothing
+                                            pPageIndexLayer = Nothing
                                         End If
                                     End If
 
                                     ' The page argument is the entry's position in the section
                                     ' list, not its local page.
-                                    IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
+                                    IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageIndexLayer, pPageFeature)
                                 End If
 
 
@@ -296,7 +296,7 @@ Partial Public Class IndexingWizardWindow
 
                 If Not SampleSizeReached() Then
                     'Set this page as the Default page in the template
-                    m_pSeriesLayoutManager.SetTemplateDefaultPage(CType(m_pTOCLayoutsManager.ActiveKey, String), CType(i, Integer))
+                    m_pSeriesLayoutManager.SetTemplateDefaultPage(m_pTOCLayoutsManager.ActiveKey, CType(i, Integer))
                     'In order to avoid code duplication, invoke the command associated with 
                     'updating the layout to refresh and update the page layout
                     pUID.Value = "FENDEVEXLayoutsCmds.RefreshLayout"
@@ -326,41 +326,41 @@ Partial Public Class IndexingWizardWindow
                                     pMapSeriesManager.SetMapFrame(pMapFrame)
                                     vIsMapSeries = True
                                     vStartPage = pMapSeriesManager.StartingPage
-                                    vMapPageOffset = vInSerPage + CInt(vStartPage) - 1
+                                    vMapPageOffset = vInSerPage + vStartPage - 1
                                     If i <= pMapSeriesManager.PageCount Then
                                         pPageFeature = pMapSeriesManager.GetPageFeature(CLng(i))
-                                        pPageLayers = pMapSeriesManager.IndexLayer
+                                        pPageIndexLayer = pMapSeriesManager.IndexLayer
                                     Else
                                         ' Unless a thematic page is found below, no page.
                                         vIsMapSeries = False
                                         pPageFeature = Nothing
-                                        pPageLayers = Nothing
+                                        pPageIndexLayer = Nothing
                                         'This MapBook starts the new DataFrame pages with 2, continuing. - NAD#1194
                                         pThemeMgr = New ElveVex.FENDEVEXThematicSeriesManager
                                         vCurrentPage = i
                                         If pThemeMgr.IsThematicSeriesFrame(pMapFrame) Then
                                             pThemeMgr.SetMapFrame(pMapFrame)
-                                            vPageView = pThemeMgr.PageCount
-                                            If vPageView > 1 Then
+                                            vThemePageCount = pThemeMgr.PageCount
+                                            If vThemePageCount > 1 Then
                                                 vIsMapSeries = True
-                                                For k = 1 To vPageView
+                                                For k = 1 To vThemePageCount
                                                     vCurrentPage = i - (k * pMapSeriesManager.PageCount)
                                                     If vCurrentPage <= pMapSeriesManager.PageCount Then
                                                         Exit For
                                                     End If
                                                 Next
                                                 pPageFeature = pMapSeriesManager.GetPageFeature(CLng(vCurrentPage))
-                                                pPageLayers = pMapSeriesManager.IndexLayer
+                                                pPageIndexLayer = pMapSeriesManager.IndexLayer
                                             End If
                                         End If
                                     End If
                                 Else
                                     pPageFeature = Nothing
-                                    pPageLayers = Nothing
+                                    pPageIndexLayer = Nothing
                                 End If
                             End If
 
-                            IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageLayers, pPageFeature)
+                            IndexMap(pMapFrame, CInt(i), vMapPageOffset, vIsMapSeries, pPageIndexLayer, pPageFeature)
 
                         End If
 

@@ -31,7 +31,6 @@ Partial Public Class IndexingWizardWindow
             Kill(sFileName)
         End If
 
-        Dim pTable As ITable
         Dim i As Object
         Dim pField As IField
         Dim pFieldEdit As IFieldEdit
@@ -86,9 +85,7 @@ Partial Public Class IndexingWizardWindow
 
         End If
 
-        pTable = pFWsp.CreateTable(sTableName, pFields, Nothing, Nothing, "")
-
-        CreateDBF = pTable
+        CreateDBF = pFWsp.CreateTable(sTableName, pFields, Nothing, Nothing, "")
 
     End Function
     Private Function GetFileName(ByVal sPath As String) As String
@@ -156,7 +153,7 @@ Partial Public Class IndexingWizardWindow
         MapIsOnLayout = True
 
         'Check if the user wants to check the index to make sure it is all on the layout
-        If chkMapOnLayout.CheckState = 1 Then 'User wants to make sure everything's on
+        If chkMapOnLayout.CheckState = CheckState.Checked Then 'User wants to make sure everything's on
 
             pDoc = m_application.Document
             pElement = pMapFrame
@@ -226,7 +223,7 @@ Partial Public Class IndexingWizardWindow
 
         SampleSizeReached = False
 
-        If chkSampleOnly.CheckState = 1 Then
+        If chkSampleOnly.CheckState = CheckState.Checked Then
 
             ' Strictly greater: with a sample size of 10 this turns True at the 11th row.
             ' Non-numeric text in txtSampleSize makes CLng throw. m_pIndexTempTable must already
@@ -251,7 +248,7 @@ Partial Public Class IndexingWizardWindow
     Private Sub TransformRectFromPageToMapUnits(ByRef pEnv As IEnvelope, ByRef pMapFrame As IMapFrame)
 
         Dim pDisplayTransformation As IDisplayTransformation
-        Dim pScreenDisplay As IDisplayTransformation
+        Dim pMapDisplayTransformation As IDisplayTransformation
         Dim pMxDoc As IMxDocument
         Dim pActiveView As IActiveView
         Dim pMap As IMap
@@ -264,11 +261,11 @@ Partial Public Class IndexingWizardWindow
         pSRActiveView = pMap
 
         pDisplayTransformation = pActiveView.ScreenDisplay.DisplayTransformation()
-        pScreenDisplay = pSRActiveView.ScreenDisplay.DisplayTransformation()
+        pMapDisplayTransformation = pSRActiveView.ScreenDisplay.DisplayTransformation()
 
         'transform the Envelope from a From Page Coordinate System to a To Screen Coordinate System
         pDisplayTransformation.TransformRect(pEnv, Nothing, esriDisplayTransformationEnum.esriTransformPosition + esriDisplayTransformationEnum.esriTransformToDevice)
-        pScreenDisplay.TransformRect(pEnv, Nothing, esriDisplayTransformationEnum.esriTransformPosition + esriDisplayTransformationEnum.esriTransformFromDevice)
+        pMapDisplayTransformation.TransformRect(pEnv, Nothing, esriDisplayTransformationEnum.esriTransformPosition + esriDisplayTransformationEnum.esriTransformFromDevice)
 
     End Sub
 
@@ -376,7 +373,7 @@ Partial Public Class IndexingWizardWindow
         Dim pPolygonFeatureClass As IFeatureClass
         Dim pFeatureIntersectLayer As IFeatureLayer
         Dim pSpatialFilter As ISpatialFilter
-        Dim pTempPolygonSelectionset As ISelectionSet
+        Dim pPointsSelectionSet As ISelectionSet
         Dim bPolygonSelection, bPointsSelection As Boolean
         Dim pSelectionSet As ISelectionSet
         Dim pFeatureSelection As IFeatureSelection
@@ -408,9 +405,9 @@ Partial Public Class IndexingWizardWindow
         pPolygonFeatureClass = pPolygonLayerClone.FeatureClass
 
         pFeatureSelection = pFeatureLayerClone
-        pTempPolygonSelectionset = pFeatureSelection.SelectionSet
+        pPointsSelectionSet = pFeatureSelection.SelectionSet
         bPointsSelection = False
-        If chkSelectedOnly.CheckState = 1 And pTempPolygonSelectionset.Count > 0 Then
+        If chkSelectedOnly.CheckState = CheckState.Checked And pPointsSelectionSet.Count > 0 Then
             bPointsSelection = True
         End If
 
@@ -432,7 +429,7 @@ Partial Public Class IndexingWizardWindow
         pSelectionSet = pPolygonLayerSelect.SelectionSet
 
         bPolygonSelection = False
-        If chkSelectedPolygonsOnly.CheckState = 1 And pSelectionSet.Count > 0 Then
+        If chkSelectedPolygonsOnly.CheckState = CheckState.Checked And pSelectionSet.Count > 0 Then
             bPolygonSelection = True
         End If
 
